@@ -216,7 +216,7 @@ Public Class Aftelklok
         If keyIsUp Or Form2.blockKlok = True Then Exit Sub
         If e.KeyCode = Keys.F1 Then
             Help.ShowDialog()
-            Dialog1.Dispose()
+            Help.Dispose()
             Exit Sub
         End If
         keyIsUp = True

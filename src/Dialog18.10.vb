@@ -203,12 +203,12 @@ Partial Public Class Dialog18
                     For i As Integer = 1 To 7
                         ' Control lookup by name ignores case, so "ts" finds the Ts labels.
                         Dim LastLabelString As String = "ts" & i
-                        Dim LastLabel = Me.Controls.Item(Labelstring)
+                        Dim LastLabel = Me.Controls.Item(LastLabelString)
                         If LastLabel.BackColor = Color.Aqua Then
                             LastLabel.BackColor = Color.White
                         End If
                         Labelstring = "Tb" & i
-                        Labelbox = Me.Controls.Item(LastLabelString)
+                        Labelbox = Me.Controls.Item(Labelstring)
                         If Labelbox.BackColor = Color.Aqua Then
                             Labelbox.BackColor = Color.White
                         End If
@@ -243,12 +243,12 @@ Partial Public Class Dialog18
                         LastPosition = 0
                         For i As Integer = 1 To 7
                             Dim LastLabelString As String = "ts" & i
-                            Dim LastLabel = Me.Controls.Item(Labelstring)
+                            Dim LastLabel = Me.Controls.Item(LastLabelString)
                             If LastLabel.BackColor = Color.Aqua Then
                                 LastLabel.BackColor = Color.White
                             End If
                             Labelstring = "Tb" & i
-                            Labelbox = Me.Controls.Item(LastLabelString)
+                            Labelbox = Me.Controls.Item(Labelstring)
                             If Labelbox.BackColor = Color.Aqua Then
                                 Labelbox.BackColor = Color.White
                             End If
@@ -299,7 +299,7 @@ Partial Public Class Dialog18
         LastPosition = 0
         For i As Integer = 1 To 7
             Dim LastLabelString As String = "ts" & i
-            Dim LastLabel = Me.Controls.Item(Labelstring)
+            Dim LastLabel = Me.Controls.Item(LastLabelString)
             If LastLabel.BackColor = Color.Aqua Then
                 LastLabel.BackColor = Color.White
             End If
@@ -307,7 +307,7 @@ Partial Public Class Dialog18
                 StartPosition = FormStartPosition.CenterScreen
             End If
             Labelstring = "Tb" & i
-            Labelbox = Me.Controls.Item(LastLabelString)
+            Labelbox = Me.Controls.Item(Labelstring)
             If Labelbox.BackColor = Color.Aqua Then
                 Labelbox.BackColor = Color.White
             End If

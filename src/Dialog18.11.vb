@@ -268,6 +268,7 @@ Partial Public Class Dialog18
 
             If Comp = "ZALDEREN" And SLT(1) = True Then
                 If EditedTSP = 0 Then
+                    Gegevensophalen.Visible = True
                     Exit Sub
                 Else
                     If GecorigeerdePuntenT(1) > EditedTSP Then
@@ -286,6 +287,7 @@ Partial Public Class Dialog18
                 If EditedTSP = 0 Then
                     PuT1.Text = TSPA(1)
                     PuT1.BackColor = Bcolor
+                    Gegevensophalen.Visible = True
                     Exit Sub
                 Else
                     If TSPA(1) > EditedTSP Then
@@ -352,6 +354,7 @@ Partial Public Class Dialog18
                 If EditedTSP = 0 Then
                     PuT2.Text = TSPA(2)
                     PuT2.BackColor = Bcolor
+                    Gegevensophalen.Visible = True
                     Exit Sub
                 Else
                     If TSPA(2) > EditedTSP Then
@@ -420,6 +423,7 @@ Partial Public Class Dialog18
                 If EditedTSP = 0 Then
                     PuT3.Text = TSPA(3)
                     PuT3.BackColor = Bcolor
+                    Gegevensophalen.Visible = True
                     Exit Sub
                 Else
                     If TSPA(3) > EditedTSP Then
@@ -485,6 +489,7 @@ Partial Public Class Dialog18
                 If EditedTSP = 0 Then
                     PuT4.Text = TSPA(4)
                     PuT4.BackColor = Bcolor
+                    Gegevensophalen.Visible = True
                     Exit Sub
                 Else
                     If TSPA(4) > EditedTSP Then
@@ -550,6 +555,7 @@ Partial Public Class Dialog18
                 If EditedTSP = 0 Then
                     PuT5.Text = TSPA(5)
                     PuT5.BackColor = Bcolor
+                    Gegevensophalen.Visible = True
                     Exit Sub
                 Else
                     If TSPA(5) > EditedTSP Then

@@ -45,6 +45,7 @@ Partial Public Class Dialog18
 				If EditedTSP = 0 Then
 					PuT6.Text = TSPA(6)
 					PuT6.BackColor = Bcolor
+					Gegevensophalen.Visible = True
 					Exit Sub
 				End If
 				' The comparison is strict. With TSPA(6) = 12, an entry of 12 passes and 11 is
@@ -112,6 +113,7 @@ Partial Public Class Dialog18
 				If EditedTSP = 0 Then
 					PuT7.Text = TSPA(7)
 					PuT7.BackColor = Bcolor
+					Gegevensophalen.Visible = True
 					Exit Sub
 				End If
 				If TSPA(7) > EditedTSP Then
@@ -259,6 +261,7 @@ Partial Public Class Dialog18
 				If EditedTSP = 0 Then
 					PuB1.Text = TSPB(1)
 					PuB1.BackColor = Bcolor
+					Gegevensophalen.Visible = True
 					Exit Sub
 				End If
 				If TSPB(1) > EditedTSP Then
@@ -322,6 +325,7 @@ Partial Public Class Dialog18
 				If EditedTSP = 0 Then
 					PuB2.Text = TSPB(2)
 					PuB2.BackColor = Bcolor
+					Gegevensophalen.Visible = True
 					Exit Sub
 				End If
 				If TSPB(2) > EditedTSP Then
@@ -385,6 +389,7 @@ Partial Public Class Dialog18
 				If EditedTSP = 0 Then
 					PuB3.Text = TSPB(3)
 					PuB3.BackColor = Bcolor
+					Gegevensophalen.Visible = True
 					Exit Sub
 				End If
 				If TSPB(3) > EditedTSP Then
@@ -448,6 +453,7 @@ Partial Public Class Dialog18
 				If EditedTSP = 0 Then
 					PuB4.Text = TSPB(4)
 					PuB4.BackColor = Bcolor
+					Gegevensophalen.Visible = True
 					Exit Sub
 				End If
 				If TSPB(4) > EditedTSP Then

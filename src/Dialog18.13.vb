@@ -7,7 +7,7 @@ Partial Public Class Dialog18
             EditedTSP = Val(PuB5.Text)
             Bcolor = PuB5.BackColor
             PuB5.BackColor = Color.Aqua
-            ' Hidden while editing. Every exit path below shows it again except the zero path.
+            ' Hidden while editing. Every exit path below shows it again.
             Gegevensophalen.Visible = False
             Dialog16.LocLeft = PuB5.Right + Left + 8
             ' Adds the vertical offset of this form, centred on a screen ResV high. With ResV 1080
@@ -40,6 +40,7 @@ Partial Public Class Dialog18
                 If EditedTSP = 0 Then
                     PuB5.Text = TSPB(5)
                     PuB5.BackColor = Bcolor
+                    Gegevensophalen.Visible = True
                     Return
                 End If
                 If TSPB(5) > EditedTSP Then
@@ -100,6 +101,7 @@ Partial Public Class Dialog18
                 If EditedTSP = 0 Then
                     PuB6.Text = TSPB(6)
                     PuB6.BackColor = Bcolor
+                    Gegevensophalen.Visible = True
                     Return
                 End If
                 If TSPB(6) > EditedTSP Then
@@ -157,6 +159,7 @@ Partial Public Class Dialog18
                 If EditedTSP = 0 Then
                     PuB7.Text = TSPB(7)
                     PuB7.BackColor = Bcolor
+                    Gegevensophalen.Visible = True
                     Return
                 End If
                 If TSPB(7) > EditedTSP Then

@@ -67,12 +67,12 @@ Partial Public Class Dialog18
                     NotGoRight = False
                     Dim End2 As Boolean = False
                     Dim End1 As Boolean = False
-                    ' On the right list, Left returns to the left list without a reset if any Ts
+                    ' On the right list, Left returns to the left list without a reset if any PlT
                     ' row has NColor. Otherwise, if visitor rows were already assigned, Reset2 is
                     ' clicked and the cursor restarts at Tb1 on the right list.
                     If Not LeftList Then
                         For a = 1 To 7
-                            Labelstring = "Ts" + a.ToString
+                            Labelstring = "PlT" + a.ToString
                             ' Controls(name) looks only at direct children of the form. A name
                             ' that is not found gives Nothing, the next BackColor read throws, and
                             ' the key ends in the empty Catch.

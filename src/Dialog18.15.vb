@@ -2,8 +2,6 @@ Partial Public Class Dialog18
     Inherits System.Windows.Forms.Form
 
     Private Labelbox As Label
-    Private Declare Function SetCursorPos Lib "user32" (ByVal X As Integer, ByVal Y As Integer) As Integer
-    Declare Function LockWindowUpdate Lib "user32" (ByVal hWnd As IntPtr) As Boolean
 
     Private Sub Email_MouseClick() Handles Email.MouseClick
         Email.BackColor = Color.LightGray

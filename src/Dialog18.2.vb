@@ -949,7 +949,6 @@ Partial Public Class Dialog18
         ' The redraw lock is released before the form closes.
         LockWindowUpdate(CType(0, IntPtr))
 
-        Me.Dispose()
         Me.Close()
         Form2.BringToFront()
 

@@ -6,7 +6,6 @@ Partial Public Class Dialog18
 
 #Region "Declaration"
 
-    Private Declare Function SetCursorPos Lib "user32" (ByVal X As Integer, ByVal Y As Integer) As Integer
 
 #End Region
 
@@ -28,7 +27,6 @@ Partial Public Class Dialog18
         Next
         DialogResult = System.Windows.Forms.DialogResult.Cancel
         SetCursorPos(CInt(Form2.LThuisploeg.Location.X + (Form2.LThuisploeg.Width / 2)), Form2.LThuisploeg.Bounds.Bottom + (Form2.LThuisploeg.Height * 2))
-        Me.Dispose()
         Me.Close()
 
     End Sub

@@ -263,6 +263,7 @@ Partial Public Class Dialog18
         Dim i As Integer, m As Integer
         Ts1.Focus()
         SelT = 0
+        TPloegOkay = False
         NumbersSet = False
         NotGoRight = False
         LeftOrderOkay = True

@@ -211,6 +211,7 @@ Partial Public Class Dialog18
         Tb3.Focus()
         If DataFromServerOkay = False Or Tb3.Text = "" Or PuB3.Text = "" Then Exit Sub
         If SLB(3) = True Then Exit Sub
+        If NumbersSetB = True Then Exit Sub
         Dim dummy As String = PuB3.Text
         LeftList = False
         SetSelectionB()

@@ -26,7 +26,6 @@ Partial Public Class Form4
                 If Dialog3.DialogResult = DialogResult.OK Then
                     Dialog3.Dispose()
                     Dialog3.Close()
-                    Form3.Dispose()
                     Form3.Close()
                     Application.DoEvents()
                     Dispose()

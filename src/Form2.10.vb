@@ -180,8 +180,8 @@ Partial Public Class Form2
                         If TRt > 0 Then
 
                             If NPB = Max_B And NPA = Max_A Then
-                                Dim Speeltijd1 As Integer = (Scorebord.Speeltijd1 / (TRt + NPA - 1))
-                                Dim Speeltijd2 As Integer = (Scorebord.Speeltijd2 / (TRt + NPB - 1))
+                                GemA = CInt(Scorebord.Speeltijd1 / (TRt + NPA - 1)) & " Sec"
+                                GemB = CInt(Scorebord.Speeltijd2 / (TRt + NPB - 1)) & " Sec"
                             ElseIf NPA = Max_A Then
                                 ' A player who reached the target gets one shot fewer in the
                                 ' divisor. For example, 980 s over 20 innings and 30 points gives
@@ -204,8 +204,9 @@ Partial Public Class Form2
                         ' The average is kept to three decimals by truncating value * 1000 and
                         ' inserting a comma. For example, 37 points in 25 innings gives 1480,
                         ' shown as "1,480", and 0.05 gives "050", shown as "0,050".
-                        TextBoxBraak = Math.Truncate((NPA / TRt) * 1000)
+                        TextBoxBraak = Math.Truncate(NPA * 1000 / TRt)
                         If Val(TextBoxBraak) < 100 Then TextBoxBraak = "0" & TextBoxBraak
+                        If Val(TextBoxBraak) < 10 Then TextBoxBraak = "0" & TextBoxBraak
                         If TextBoxBraak > 0 Then
                             GemA = TextBoxBraak.Insert(TextBoxBraak.Length - 3, ",")
                         Else
@@ -213,8 +214,9 @@ Partial Public Class Form2
                         End If
                         If Mid(GemA, 1, 1) = "," Then GemA = "0" & GemA
 
-                        TextBoxBraak = Math.Truncate((NPB / TRt) * 1000)
+                        TextBoxBraak = Math.Truncate(NPB * 1000 / TRt)
                         If Val(TextBoxBraak) < 100 Then TextBoxBraak = "0" & TextBoxBraak
+                        If Val(TextBoxBraak) < 10 Then TextBoxBraak = "0" & TextBoxBraak
                         If TextBoxBraak > 0 Then
                             GemB = TextBoxBraak.Insert(TextBoxBraak.Length - 3, ",")
                         Else
@@ -306,9 +308,8 @@ Partial Public Class Form2
         If TimeMode Then
             If NPB = Max_B And NPA = Max_A And Scorebord.Speeltijd1 > 0 And Scorebord.Speeltijd2 > 0 Then
 
-                Dim Speeltijd1 As Integer = (Scorebord.Speeltijd1 / (TRt + NPA - 1))
-
-                Dim Speeltijd2 As Integer = (Scorebord.Speeltijd2 / (TRt + NPB - 1))
+                GemA = CInt(Scorebord.Speeltijd1 / (TRt + NPA - 1)) & " Sec"
+                GemB = CInt(Scorebord.Speeltijd2 / (TRt + NPB - 1)) & " Sec"
 
             ElseIf NPA = Max_A And Scorebord.Speeltijd1 > 0 And Scorebord.Speeltijd2 > 0 Then
                 GemA = CInt(Scorebord.Speeltijd1 / (TRt + NPA - 1)) & " Sec"
@@ -351,9 +352,10 @@ Partial Public Class Form2
                 End If
             Else
                 Dim Gema_txt As String = ""
-                Gema_txt = Math.Truncate((NPA / TRt) * 1000)
+                Gema_txt = Math.Truncate(NPA * 1000 / TRt)
                 If Val(Gema_txt) < 100 Then Gema_txt = "0" & Gema_txt
-                If Len(Gema_txt) = 3 Then
+                If Val(Gema_txt) < 10 Then Gema_txt = "0" & Gema_txt
+                If Len(Gema_txt) >= 3 Then
                     If Gema_txt > 0 Then
                         GemA = Gema_txt.Insert(Gema_txt.Length - 3, ",")
                     Else
@@ -364,9 +366,10 @@ Partial Public Class Form2
                     GemA = "0"
                 End If
 
-                Gema_txt = Math.Truncate((NPB / TRt) * 1000)
+                Gema_txt = Math.Truncate(NPB * 1000 / TRt)
                 If Val(Gema_txt) < 100 Then Gema_txt = "0" & Gema_txt
-                If Len(Gema_txt) = 3 Then
+                If Val(Gema_txt) < 10 Then Gema_txt = "0" & Gema_txt
+                If Len(Gema_txt) >= 3 Then
                     If Gema_txt > 0 Then
                         GemB = Gema_txt.Insert(Gema_txt.Length - 3, ",")
                     Else

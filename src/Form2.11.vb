@@ -11,10 +11,6 @@ Partial Public Class Form2
     Inherits Form
 #Region " Windows Form Designer generated code "
     
-    ''' <summary>
-    ''' Passing Nothing unlocks. Win32 allows only one window to be locked at a time.
-    ''' </summary>
-    Declare Function LockWindowUpdate Lib "user32" (ByVal hWnd As IntPtr) As Boolean
     
 #End Region
     ''' <summary>
@@ -81,8 +77,8 @@ Partial Public Class Form2
                 ' longer exists locally is therefore removed from the backup as well.
                 If File.Exists(USBDrive + "Email.dat") Then File.Delete(USBDrive + "Email.dat")
                 If File.Exists(IniDir + "Email.dat") Then My.Computer.FileSystem.CopyFile(IniDir + "Email.dat", USBDrive + "Email.dat", True)
-                If File.Exists(USBDrive + "Speler.dat") Then System.IO.File.Delete(USBDrive + "Speler.dat")
-                If File.Exists(IniDir + "Speler.dat") Then System.IO.File.Copy(IniDir + "Speler.dat", USBDrive + "Speler.dat", True)
+                If File.Exists(USBDrive + "Spelers.dat") Then System.IO.File.Delete(USBDrive + "Spelers.dat")
+                If File.Exists(IniDir + "Spelers.dat") Then System.IO.File.Copy(IniDir + "Spelers.dat", USBDrive + "Spelers.dat", True)
                 If File.Exists(USBDrive + "Wed1.dat") Then System.IO.File.Delete(USBDrive + "Wed1.dat")
                 If File.Exists(IniDir + "Wed1.dat") Then System.IO.File.Copy(IniDir + "Wed1.dat", USBDrive + "Wed1.dat", True)
                 ' Unlike the other files, Bp.dat on the drive is left in place when there is no

@@ -77,6 +77,7 @@ Partial Public Class Form2
         If Asc(e.KeyChar) = WH_KEYBOARD_LL Or Asc(e.KeyChar) = Keys.Tab Then
             e.Handled = True
         End If
+        ResetButColor()
         DataChanged = True
         ' MOff records that this form is registered as a message filter, which keeps the mouse
         ' blocked. The check stops the filter from being added twice, so whatever clears MOff must
@@ -90,6 +91,7 @@ Partial Public Class Form2
         End If
         ' This runs on every keystroke, not only when the filter has just been added.
         MouseOffTimer.Start()
+        SPT1.Select()
 
         ' The timeout for match 1 is long while any other field of the row is still empty, medium
         ' while FieldHasNochars is set, and short otherwise. FieldHasNochars comes from the

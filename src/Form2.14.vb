@@ -3,10 +3,6 @@ Partial Public Class Form2
     Inherits System.Windows.Forms.Form
     Implements IMessageFilter
 
-    ''' <summary>
-    ''' This is the user32 Win32 call. Its coordinates are screen pixels.
-    ''' </summary>
-    Private Declare Function SetCursorPos Lib "user32" (ByVal X As Integer, ByVal Y As Integer) As Integer
 
     Sub Opgaan1Click()
         ' Confirmation is asked only when switching to the home side (opgaan is False) on a game
@@ -186,7 +182,7 @@ Partial Public Class Form2
                     End If
             End Select
         End If
-        Timer2.Stop()
+        Timer1.Stop()
         t1tick = 0
         DataChanged = True
         T1.Visible = False
@@ -202,10 +198,10 @@ Partial Public Class Form2
         SPT3.BackColor = Color.White
         SPT4.BackColor = Color.White
 
-        SPT1.BackColor = Color.White
-        SPT2.BackColor = Color.White
-        SPT3.BackColor = Color.White
-        SPT4.BackColor = Color.White
+        SPB1.BackColor = Color.White
+        SPB2.BackColor = Color.White
+        SPB3.BackColor = Color.White
+        SPB4.BackColor = Color.White
         LThuisploeg.BackColor = Color.White
         ' This follows the same rule as the home path. With none of W1 to W4 yellow, everything is
         ' cleared, but no side is marked and opgaan keeps its value.

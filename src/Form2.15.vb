@@ -18,8 +18,8 @@ Partial Public Class Form2
             Datum.Text = Datum.Text.Replace("/", "-")
         End If
         Try
-            Datum.Text.TrimEnd()
-            Datum.Text.TrimStart()
+            Datum.Text = Datum.Text.TrimEnd()
+            Datum.Text = Datum.Text.TrimStart()
             ' Pads a one-digit day when no prefix is present: "1-5-2024" becomes "01-5-2024". The
             ' next line then finds the dash at index 4 and pads the month, giving "01-05-2024".
             If Datum.Text(1) = "-" Or Datum.Text(1) = "/" Then Datum.Text = Datum.Text.Insert(0, "0")
@@ -553,7 +553,7 @@ Partial Public Class Form2
     ''' </summary>
     Private Sub TSPST1_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TSPST1.Validating
         If TSPST1.Text <> "" And Not IsNumeric(TSPST1.Text) Then MsgBox("De punten voor thuisspeler 1 is geen getal", vbCritical)
-        If Val(TSPST1.Text) > 100 Then MsgBox("Fout in de punten voor bezoeker 1", vbCritical)
+        If Val(TSPST1.Text) > 100 Then MsgBox("Fout in de punten voor thuisspeler 1", vbCritical)
     End Sub
 
     ''' <summary>
@@ -561,7 +561,7 @@ Partial Public Class Form2
     ''' </summary>
     Private Sub TSPST2_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TSPST2.Validating
         If TSPST2.Text <> "" And Not IsNumeric(TSPST2.Text) Then MsgBox("De punten voor thuisspeler 2 is geen getal", vbCritical)
-        If Val(TSPST2.Text) > 100 Then MsgBox("Fout in de punten voor bezoeker 2", vbCritical)
+        If Val(TSPST2.Text) > 100 Then MsgBox("Fout in de punten voor thuisspeler 2", vbCritical)
     End Sub
 
     ''' <summary>
@@ -569,7 +569,7 @@ Partial Public Class Form2
     ''' </summary>
     Private Sub TSPST3_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TSPST3.Validating
         If TSPST3.Text <> "" And Not IsNumeric(TSPST3.Text) Then MsgBox("De punten voor thuisspeler 3 is geen getal", vbCritical)
-        If Val(TSPST3.Text) > 100 Then MsgBox("Fout in de punten voor bezoeker 3", vbCritical)
+        If Val(TSPST3.Text) > 100 Then MsgBox("Fout in de punten voor thuisspeler 3", vbCritical)
     End Sub
 
 End Class

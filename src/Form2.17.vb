@@ -103,7 +103,7 @@ Partial Public Class Form2
                 Try
                     ' One line per slot, three lines in all. A write failure is ignored and the
                     ' in-memory list stays as updated.
-                    Using iWriter As New StreamWriter(UserMap & "Settings\LaatstePloegen.dat")
+                    Using iWriter As New StreamWriter(LocalMap & "LaatstePloegen.dat")
                         For FormI As Integer = 1 To 3 Step 1
                             iWriter.WriteLine(LaatstePloegen(FormI))
                         Next

@@ -144,19 +144,20 @@ Partial Public Class Form2
 
                     Dim NoFreeSpace As Boolean = False
                     ' A removable drive must keep 1 MB free beyond the size of its
-                    ' ZALDEREN-Uitslagen folder, and an external hard disk 10 MB. For example, 80
+                    ' SeldaVik folder, and an external hard disk 10 MB. For example, 80
                     ' MB free with a 30 MB folder leaves 50 MB, so the drive is kept. Without that
                     ' folder the drive is dropped.
+                    TotalSize = 0
                     If RequestUSBBackup Then
-                        If Directory.Exists(USBDrive & "ZALDEREN-Uitslagen\") Then
-                            If AvailableSpace - GetDirSize(USBDrive & "ZALDEREN-Uitslagen\") > 1000000 Then
+                        If Directory.Exists(USBDrive & "SeldaVik\") Then
+                            If AvailableSpace - GetDirSize(USBDrive & "SeldaVik\") > 1000000 Then
                                 SpaceToLow = False
                                 NoFreeSpace = True
                             End If
                         End If
                     Else
-                        If Directory.Exists(USBDrive & "ZALDEREN-Uitslagen\") Then
-                            If AvailableSpace - GetDirSize(USBDrive & "ZALDEREN-Uitslagen\") > 10000000 Then
+                        If Directory.Exists(USBDrive & "SeldaVik\") Then
+                            If AvailableSpace - GetDirSize(USBDrive & "SeldaVik\") > 10000000 Then
                                 SpaceToLow = False
                                 NoFreeSpace = True
                             End If
@@ -197,7 +198,7 @@ Partial Public Class Form2
                 Application.DoEvents()
 
 
-                LocalUSBDriveMap = USBDrive & "ZALDEREN-Uitslagen\Local"
+                LocalUSBDriveMap = USBDrive & "SeldaVik\Local"
 
                 Try
 
@@ -510,7 +511,7 @@ Partial Public Class Form2
         Application.DoEvents()
         Me.TopMost = False
 
-        LockWindowUpdate(Me.Handle)
+        LockWindowUpdate(IntPtr.Zero)
     End Sub
     Public Sub SetButtonsEnabled()
         Me.HelpKnop.Enabled = True

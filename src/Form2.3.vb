@@ -9,9 +9,6 @@ Partial Public Class Form2
     Inherits System.Windows.Forms.Form
     Implements IMessageFilter
 
-    Private Const WM_DEVICECHANGE As Integer = 537
-    Private Const DBT_DEVICEARRIVAL As Integer = &H8000
-    Private Const DBT_DEVICEREMOVECOMPLETE As Integer = &H8004
 
     Protected Overrides Sub WndProc(ByRef m As Message)
         Dim DoDiskBackup As Boolean = False
@@ -51,7 +48,7 @@ Partial Public Class Form2
                                 For Each currOpenForm As Form In allOpenForms
                                     If InStr(currOpenForm.Name, "Dialog") = 1 Or
                                         InStr(currOpenForm.Name, "Geluidsetting") = 1 Or
-                                        InStr(currOpenForm.Name, "Ploegenlijst") = 1 Or
+                                        InStr(currOpenForm.Name, "PloegenLijst") = 1 Or
                                         InStr(currOpenForm.Name, "Varken") = 1 Or
                                         InStr(currOpenForm.Name, "Vingerknip") = 1 Then currOpenForm.Dispose()
                                 Next
@@ -61,7 +58,7 @@ Partial Public Class Form2
                                 If RemovedDrivePath = ConnectedUSBDrives(n) Then
                                     ' USBDrive is cleared only when it points at the backup folder
                                     ' on this drive and that folder can no longer be found.
-                                    If (USBDrive = RemovedDrivePath & "ZALDEREN-Uitslagen\Wedstrijddata\") And
+                                    If (USBDrive = RemovedDrivePath & "SeldaVik\Wedstrijddata\") And
                                 Not Directory.Exists(USBDrive) Then
                                         USBDrive = ""
                                         Backup.Text = "Geen backup apparaat"
@@ -239,7 +236,6 @@ Partial Public Class Form2
         Return (numToCheck And 1) = 0
     End Function
 
-    Public Declare Function LockWindowUpdate Lib "user32" (ByVal hWnd As IntPtr) As Boolean
 
     ''' <summary>
     ''' Font falls back to another family when the name is not installed, so a differing name means
@@ -251,20 +247,7 @@ Partial Public Class Form2
         End Using
     End Function
 
-    Public Declare Sub mouse_event Lib "user32" (
-        ByVal dwFlags As Long, ByVal dx As Long,
-        ByVal dy As Long, ByVal cButtons As Long,
-        ByVal dwExtraInfo As Long)
 
-    Public Declare Function SendMessageW Lib "user32" (ByVal hWnd As IntPtr, ByVal Msg As Integer,
-                        ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
-    ''' <summary>
-    ''' WM_APPCOMMAND carries the command in the high word of lParam, so &amp;HA0000 gives &amp;HA.
-    ''' </summary>
-    Private Const VolUp = &HA0000 'Volume + voor 1 click
-    Private Const VolDn = &H90000 'Volume - voor 1 click
-    Private Declare Function SetCursorPos Lib "user32" (ByVal X As Integer, ByVal Y As Integer) As Integer
-    Public Declare Function ShowCursor Lib "user32" (ByVal bShow As Integer) As Integer
 
     ''' <summary>
     ''' Volume keys are turned into WM_APPCOMMAND (&amp;H319) messages to this window. VolumeUp

@@ -278,6 +278,7 @@ Partial Public Class Form2
             If SPT1.Text = "" Then Gegevens1 = False
             If SPT2.Text = "" Then Gegevens2 = False
             If SPT3.Text = "" Then Gegevens3 = False
+            If SPT4.Text = "" Then Gegevens4 = False
             If SPB1.Text = "" Then Gegevens1 = False
             If SPB2.Text = "" Then Gegevens2 = False
             If SPB3.Text = "" Then Gegevens3 = False
@@ -285,6 +286,7 @@ Partial Public Class Form2
             If TSPST1.Text = "" Then Gegevens1 = False
             If TSPST2.Text = "" Then Gegevens2 = False
             If TSPST3.Text = "" Then Gegevens3 = False
+            If TSPST4.Text = "" Then Gegevens4 = False
             If TSPSB1.Text = "" Then Gegevens1 = False
             If TSPSB2.Text = "" Then Gegevens2 = False
             If TSPSB3.Text = "" Then Gegevens3 = False

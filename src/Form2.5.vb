@@ -352,12 +352,12 @@ Partial Public Class Form2
         ' MinutenTik starts at 1 and rises once per counted pair, so three restored turns give
         ' MinutenTik 4 and BRTNum 3.
         If Not MinutenTik = 0 Then BRTNum = MinutenTik - 1
-        ' A value above 99 set here means the 100-pair cap was hit; if a target of table 1 is now
+        ' A value above 99 set here means the 100-pair cap was hit; if a target of this game is now
         ' higher than the stored check value, the last two lines are dropped and the count is held
         ' at 99.
         If BRTNum > 99 And Pchanged Then
             RunningGame = iniDir + "Wed" + CType(RecoverWed, String) + ".dat"
-            If (TSPACheck(1) < Val(TSPST1.Text)) Or (TSPBCheck(1) < Val(TSPSB1.Text)) Then
+            If (TSPACheck(RecoverWed) < Val(Controls.Find("TSPST" & RecoverWed, True)(0).Text)) Or (TSPBCheck(RecoverWed) < Val(Controls.Find("TSPSB" & RecoverWed, True)(0).Text)) Then
                 Scorebord.DelLast2Lines()
                 Application.DoEvents()
                 BRTNum = 99

@@ -202,7 +202,7 @@ Partial Public Class Form2
             Exit Sub
         End Try
         ' Without a usable D: drive, all data goes under C:.
-        If Not foundDriveD Then UserMap = "C:\SeldaVik\"
+        If Not foundDriveD Then UserMap = Environ("SystemDrive") & "\SeldaVik\"
         If Not System.IO.Directory.Exists(UserMap) Then
             System.IO.Directory.CreateDirectory(UserMap)
         End If
@@ -385,7 +385,7 @@ Partial Public Class Form2
         End With
 
         With LThuisploeg
-            .Location = New Point(LThuisploeg.Location.X * verhh, LThuisploeg.Top)
+            .Location = New Point(LThuisploeg.Location.X * verhh, LThuisploeg.Top * verhv)
             .Font = LLokaal.Font
         End With
         With LBezoekers
@@ -695,7 +695,7 @@ Partial Public Class Form2
             TopMost = False
             Dialog15.ShowDialog()
             Dialog15.Dispose()
-            UserMap = "C:\SeldaVik\"
+            UserMap = Environ("SystemDrive") & "\SeldaVik\"
             iniDir = UserMap & "Wedstrijddata\"
             Form6.Close()
         End Try

@@ -70,7 +70,7 @@ Partial Public Class Form2
             ' delete ends the block silently, so the deletes after it are skipped.
             If Newmatch Then
                 Try
-                    If File.Exists(USBDrive & "Speler.dat") = True Then File.Delete(USBDrive & "Speler.dat")
+                    If File.Exists(USBDrive & "Spelers.dat") = True Then File.Delete(USBDrive & "Spelers.dat")
                     If File.Exists(USBDrive & "Wed1.dat") = True Then File.Delete(USBDrive & "Wed1.dat")
                     If File.Exists(USBDrive & "Wed2.dat") = True Then File.Delete(USBDrive & "Wed2.dat")
                     If File.Exists(USBDrive & "Wed3.dat") = True Then File.Delete(USBDrive & "Wed3.dat")

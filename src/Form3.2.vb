@@ -2,9 +2,6 @@ Imports System.IO
 Partial Public Class Form3
     Inherits System.Windows.Forms.Form
 
-    Public Declare Function GetKeyState Lib "user32" (ByVal ByValnVirtKey As Integer) As Short
-    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Long, ByVal dwExtraInfo As Long)
-    Declare Function LockWindowUpdate Lib "user32" (ByVal hWnd As IntPtr) As Boolean
     Public Shared Function RemoveAttribute(ByVal attributes As FileAttributes, ByVal attributesToRemove As FileAttributes) As FileAttributes
         ' e.g. ReadOnly Or Hidden, removing ReadOnly, gives Hidden.
         Return attributes And Not attributesToRemove

@@ -163,9 +163,9 @@ Partial Public Class Form3
                 ' HReeks1B cover innings 1 to 99 only. Innings beyond 100 are read but not stored.
                 If Teller = 100 Then On100 = True
                 If Teller > 100 Then BeurtenM1 = 100
-                ' Any game with more than 51 innings makes the layout at the end place two panels
+                ' Any game with more than 50 innings makes the layout at the end place two panels
                 ' side by side.
-                If Teller > 51 Then Panel2View = True
+                If Teller > 50 Then Panel2View = True
 
                 If strInput = "" Or (Len(strInput) > 0 And Not IsNumeric(strInput)) Then
                     If Teller <= 100 Then W1A(Teller) = 255
@@ -238,7 +238,7 @@ Partial Public Class Form3
 
                 If Teller = 100 Then On100 = True
                 If Teller > 100 Then BeurtenM2 = 100
-                If Teller > 51 Then Panel2View = True
+                If Teller > 50 Then Panel2View = True
 
                 If strInput = "" Or (Len(strInput) > 0 And Not IsNumeric(strInput)) Then
                     If Teller <= 100 Then W2A(Teller) = 255
@@ -308,7 +308,7 @@ Partial Public Class Form3
 
                 If Teller = 100 Then On100 = True
                 If Teller > 100 Then BeurtenM3 = 100
-                If Teller > 51 Then Panel2View = True
+                If Teller > 50 Then Panel2View = True
 
                 If strInput = "" Or (Len(strInput) > 0 And Not IsNumeric(strInput)) Then
                     If Teller <= 100 Then W3A(Teller) = 255
@@ -377,7 +377,7 @@ Partial Public Class Form3
 
                 If Teller = 100 Then On100 = True
                 If Teller > 100 Then BeurtenM4 = 100
-                If Teller > 51 Then Panel2View = True
+                If Teller > 50 Then Panel2View = True
 
                 If strInput = "" Or (Len(strInput) > 0 And Not IsNumeric(strInput)) Then
                     If Teller <= 100 Then W4A(Teller) = 255

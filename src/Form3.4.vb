@@ -4,7 +4,6 @@ Imports System.IO
 Partial Public Class Form3
     Inherits System.Windows.Forms.Form
 
-    Friend Afdruk2 As String
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
 
@@ -183,8 +182,8 @@ Partial Public Class Form3
                     End Try
                 End If
 
-                If System.IO.File.Exists(Form2.UserMap & BestandNaamBasis & ".$$$") Then
-                    objFSO2.DeleteFile(Form2.UserMap & BestandNaamBasis & ".$$$", True)
+                If System.IO.File.Exists(m) Then
+                    If System.IO.File.Exists(Form2.UserMap & BestandNaamBasis & ".$$$") Then objFSO2.DeleteFile(Form2.UserMap & BestandNaamBasis & ".$$$", True)
                     System.IO.File.Move(m, Form2.UserMap & BestandNaamBasis & ".$$$")
                 End If
             End If

@@ -105,7 +105,7 @@ Partial Public Class Form4
 
         Try
             If File.Exists(Form2.UserMap & "Settings\Reclame\Reclame3.Png") = True Then
-                Me.PictureBox2.Image = Image.FromFile(Form2.UserMap & "Settings\Reclame\Reclame3.Png")
+                Me.PictureBox3.Image = Image.FromFile(Form2.UserMap & "Settings\Reclame\Reclame3.Png")
             End If
         Catch
             MsgBox("Onbekende fout in Reclame3.png." & vbNewLine & "De interne afbeelding wordt geladen.")
@@ -680,7 +680,6 @@ Partial Public Class Form4
                 ExPnt4A.Text = "0,5"
                 ExPnt4B.Text = "0,5"
             End If
-        End If
 
         ps = 0
 
@@ -725,6 +724,7 @@ Partial Public Class Form4
             Pnt4B.Text = Str(ps)
         Else
             Pnt4B.Text = "0.00"
+        End If
         End If
 
         ' Str() always writes "." as the decimal point. Under nl-BE, CDec reads "." as a group

@@ -12,7 +12,6 @@ Imports NAudio.Wave
 Partial Public Class Form4
     Inherits System.Windows.Forms.Form
 
-    Declare Function LockWindowUpdate Lib "user32" (ByVal hWnd As IntPtr) As Boolean ' API koppeling naar window updates vergrendelen en vrijgeven.
 
     ''' <summary>
     ''' Builds the summary-sheet file name, clears any old image of that name out of the way, then

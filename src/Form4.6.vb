@@ -45,7 +45,7 @@ Partial Public Class Form4
                         Dim logicaldisks = New Management.ManagementObjectSearcher(
                     $"associators of {{Win32_DiskPartition.DeviceID='{partition("DeviceID")}'}} where AssocClass = Win32_LogicalDiskToPartition").Get()
                         For Each logicaldisk In logicaldisks
-                            Dim volumename = logicaldisk
+                            Dim volumename = logicaldisk("Name")
                             If volumename IsNot Nothing Then
                                 ' Maps the logical disk back to a DriveInfo so the stored value
                                 ' has the same root form ("E:\") as the removable list.

@@ -114,7 +114,7 @@ SetLastError:=True, ExactSpelling:=True)> _
             .Width = .Width * Scorebord.Verhh
             .Height = LVolume.Height
             ' The font size is half the label height, e.g. a height of 132 gives a 66-point font.
-            .Font = New Font(Volume.Name, (Volume.Height * 0.5))
+            .Font = New Font(Volume.Font.Name, (Volume.Height * 0.5))
         End With
         With Up
             .Top = .Top * Scorebord.Verhh
@@ -133,7 +133,7 @@ SetLastError:=True, ExactSpelling:=True)> _
             .Height = Up.Height
             .Width = .Width * Scorebord.Verhh
             .Left = Down.Right + 5 * Scorebord.Verhh
-            .Font = New Font(Test.Name, (.Height * 0.5))
+            .Font = New Font(Test.Font.Name, (.Height * 0.5))
         End With
         With Okay
             .Top = .Top * Scorebord.Verhh

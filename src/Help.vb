@@ -16,7 +16,7 @@ Public Class Help
         LockWindowUpdate(Me.Handle)
 
         With Sluiten
-            .Font = New Font(Sluiten.Name, Sluiten.Font.Size * Scorebord.Verhv)
+            .Font = New Font(Sluiten.Font.Name, Sluiten.Font.Size * Scorebord.Verhv)
             .Height = 75 * Scorebord.Verhv
             .Width = 1300 * Scorebord.Verhh
             .Left = 0

@@ -37,7 +37,7 @@ Public Class RemoteSetting
 
         Cursor = Form2.cur
         If Me.FromOpenScorebord Then
-            SetCursorPos(Me.Top + Me.OK_Button.Top + (Me.OK_Button.Height / 2), Me.Left + (Me.OK_Button.Left / 2))
+            SetCursorPos(Me.Left + (Me.OK_Button.Left / 2), Me.Top + Me.OK_Button.Top + (Me.OK_Button.Height / 2))
             Application.DoEvents()
 
             Do While Form2.MouseStatus < 0

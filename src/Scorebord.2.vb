@@ -4,7 +4,6 @@ Imports System.Runtime.InteropServices
 Partial Public Class Scorebord
     Inherits System.Windows.Forms.Form
 
-    Public Const VK_NUMLOCK = &H90
     Function GetDirSize(ByVal RootFolder As String) As Long
         ' Loop through all the files in the current parent and
         ' sum their lengths
@@ -27,13 +26,6 @@ Partial Public Class Scorebord
         Return Form2.TotalSize
     End Function
 
-    Private Const VolUp As Integer = &HA0000
-    Private Const VolDn As Integer = &H90000
-    ''' <summary>
-    ''' &amp;H319 is WM_APPCOMMAND. The command sits in the high word of lParam, e.g. 10 &lt;&lt; 16
-    ''' = &amp;HA0000 and 9 &lt;&lt; 16 = &amp;H90000.
-    ''' </summary>
-    Private Const MsgNo As Integer = &H319
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
         Select Case keyData
             Case Keys.VolumeUp

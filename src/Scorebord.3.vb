@@ -227,7 +227,6 @@ Partial Public Class Scorebord
 
 #End Region
 
-    Public Const VK_NUMLOCK As Integer = &H90 'NumLock
 
 #Region "Form1_Load"
 

@@ -4,10 +4,6 @@ Imports System.Threading
 Partial Public Class Scorebord
     Inherits System.Windows.Forms.Form
 
-    Public Const VK_NUMLOCK As Integer = &H90
-    Private Declare Function SetCursorPos Lib "user32" (ByVal X As Integer, ByVal Y As Integer) As Integer
-    Declare Function GetKeyState Lib "user32" (ByVal ByValnVirtKey As Integer) As Short
-    Declare Function LockWindowUpdate Lib "user32" (ByVal hWnd As IntPtr) As Boolean
 
     ''' <summary>
     ''' Lays out the whole board for a ResH by ResV screen, so ResH, ResV, Verhh and Verhv must be
@@ -253,7 +249,7 @@ Partial Public Class Scorebord
             .Height = 90 * Verhh
             .Left = 0
             .Top = HSA.Top - PTS1.Height
-            .Font = New Font(PTS1.Name, CType(PTS1.Height * 0.7, Single))
+            .Font = New Font(PTS1.Font.Name, CType(PTS1.Height * 0.7, Single))
         End With
 
         With PTS2

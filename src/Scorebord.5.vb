@@ -3,26 +3,6 @@ Imports System.Runtime.InteropServices
 Partial Public Class Scorebord
     Inherits System.Windows.Forms.Form
 
-    Public Const VK_NUMLOCK As Int32 = &H90
-    <DllImport("user32")>
-    Private Shared Function SetCursorPos(ByVal X As Int32, ByVal Y As Int32) As Int32
-    End Function
-
-    <DllImport("user32")>
-    Public Shared Function GetKeyState(ByVal ByValnVirtKey As Int32) As Int16
-    End Function
-
-    <DllImport("user32")>
-    Public Shared Function LockWindowUpdate(ByVal hWnd As IntPtr) As Boolean
-    End Function
-
-    <DllImport("user32")>
-    Public Shared Function SendMessageW(ByVal hWnd As IntPtr, ByVal Msg As Int32, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
-    End Function
-
-    <System.Runtime.InteropServices.DllImport("user32.dll")>
-    Private Shared Function GetAsyncKeyState(ByVal vKey As System.Windows.Forms.Keys) As Short
-    End Function
 
     ''' <summary>
     ''' Routes every key on the scoreboard. Checks run in order and most end the handler, so moving
@@ -166,7 +146,7 @@ Partial Public Class Scorebord
                 If Val(BRT.Text) > 0 Then
                     Dim txt As String = ""
                     ' Example: BPA = 25, BRT = 12 gives 2083 (truncated), shown as "2,083".
-                    txt = CStr(Math.Truncate(Val(BPA.Text) / Val(BRT.Text) * 1000))
+                    txt = CStr(Math.Truncate(Val(BPA.Text) * 1000 / Val(BRT.Text)))
                     ' Padding to three digits keeps the comma insert index at 0 or more: BPA = 1,
                     ' BRT = 200 gives 5, then "005", ",005" and finally "0,005".
                     If Val(txt) < 100 Then txt = "0" + txt
@@ -179,7 +159,7 @@ Partial Public Class Scorebord
                     End If
                     If Mid(Gem1, 1, 1) = "," Then Gem1 = "0" + Gem1
                     GemA.Text = Gem1
-                    txt = CStr(Math.Truncate(Val(BPB.Text) / Val(BRT.Text) * 1000))
+                    txt = CStr(Math.Truncate(Val(BPB.Text) * 1000 / Val(BRT.Text)))
                     If Val(txt) < 100 Then txt = "0" + txt
                     If Val(txt) < 10 Then txt = "0" + txt
                     If CDbl(txt) > 0 Then

@@ -707,6 +707,7 @@ Partial Public Class Scorebord
                                     Using writePosLast As StreamWriter = New StreamWriter(Form2.iniDir & "StartPositie")
                                         For n = 1 To 4
                                             If n = Form2.RecoverWed Then
+                                                Form2.StartPositie(n) = "A"
                                                 writePosLast.WriteLine("A")
                                             Else
                                                 writePosLast.WriteLine(Form2.StartPositie(n))
@@ -773,7 +774,7 @@ Partial Public Class Scorebord
                                 ' 37 and BRT 12 give 3083, shown as "3,083". BPA 5 and BRT 12
                                 ' give 416, shown as "0,416". BPA 1 and BRT 200 give 5, padded
                                 ' to "005" and shown as "0,005". A result of 0 shows 0.
-                                gemstr = Math.Truncate(Val(BPA.Text) / Val(BRT.Text) * 1000)
+                                gemstr = Math.Truncate(Val(BPA.Text) * 1000 / Val(BRT.Text))
                                 If Val(gemstr) < 100 Then gemstr = "0" & gemstr
                                 If Val(gemstr) < 10 Then gemstr = "0" & gemstr
                                 If CDbl(gemstr) > 0 Then Gem1 = gemstr.Insert(gemstr.Length - 3, ",") Else Gem1 = 0
@@ -1149,9 +1150,9 @@ Partial Public Class Scorebord
                                 If UsedBackA Then DubbelOpA = True
                                 UsedBackB = True
                                 UsedBackA = False
-                                ' Below 99, one line is removed and only the single entry is
+                                ' Below 100, one line is removed and only the single entry is
                                 ' rewritten.
-                                If Val(BRT.Text) < 99 Then
+                                If Val(BRT.Text) < 100 Then
                                     DelLastLine()
                                     WriteSingle = True
                                 End If
@@ -1313,7 +1314,7 @@ Partial Public Class Scorebord
                                 WriteSingle = False
                                 Dim gemstr As String = ""
                                 LastNPB(Form2.RecoverWed) = Val(NPB.Text)
-                                gemstr = Math.Truncate(Val(BPB.Text) / Val(BRT.Text) * 1000)
+                                gemstr = Math.Truncate(Val(BPB.Text) * 1000 / Val(BRT.Text))
                                 If Val(gemstr) < 100 Then gemstr = "0" & gemstr
                                 If Val(gemstr) < 10 Then gemstr = "0" & gemstr
                                 If CDbl(gemstr) > 0 Then Gem2 = gemstr.Insert(gemstr.Length - 3, ",") Else Gem2 = 0

@@ -3,7 +3,6 @@ Imports System.IO
 Partial Public Class Scorebord
     Inherits System.Windows.Forms.Form
 
-    Public Const VK_NUMLOCK As Integer = &H90
 
     Private Sub NPA_TextChanged(sender As Object, e As EventArgs) Handles NPA.TextChanged
         If NPA.Text.Length > 3 Then
@@ -104,8 +103,7 @@ Partial Public Class Scorebord
                         IO.File.Delete(Form2.RunningGame)
                         IO.File.Move(Form2.iniDir & "$$$.$$$", Form2.RunningGame)
                     End If
-                    WriteOnDisk = False
-                    Exit Sub
+                    Exit Do
                 Else
                     GameDetailUpdateStream.Write(vbCrLf & PreviousLine)
                 End If
@@ -369,6 +367,7 @@ Partial Public Class Scorebord
     Public Sub CheckUSBConnection()
         ' Write test: an empty folder is moved from UserMap onto the USB drive and deleted there;
         ' any failure marks the drive unreadable.
+        DriveNotReadable = False
         Directory.CreateDirectory(Form2.UserMap & "$$$")
         Application.DoEvents()
         Try

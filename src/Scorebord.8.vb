@@ -157,19 +157,20 @@ Partial Public Class Scorebord
             Application.DoEvents()
             If SpaceOK = True Then
                 Dim OK As Boolean = False
+                Form2.TotalSize = 0
                 If OldUSBdriveDetect Then
-                    If Directory.Exists(Form2.USBDrive & "ZALDEREN-Uitslagen\") Then
+                    If Directory.Exists(Form2.USBDrive & "SeldaVik\") Then
                         ' Free space minus the size of the existing results folder must exceed
                         ' 1,000,000 bytes on this path. Example: 50,000,000 free and a 45,000,000
                         ' folder leaves 5,000,000, which passes here but fails the 10,000,000
                         ' margin used below.
-                        If Form2.AvailableSpace - GetDirSize(Form2.USBDrive & "ZALDEREN-Uitslagen\") > 1000000 Then
+                        If Form2.AvailableSpace - GetDirSize(Form2.USBDrive & "SeldaVik\") > 1000000 Then
                             SpaceOK = False
                             OK = True
                         End If
                     End If
-                ElseIf Directory.Exists(Form2.USBDrive & "ZALDEREN-Uitslagen\") Then
-                    If Form2.AvailableSpace - GetDirSize(Form2.USBDrive & "ZALDEREN-Uitslagen\") > 10000000 Then
+                ElseIf Directory.Exists(Form2.USBDrive & "SeldaVik\") Then
+                    If Form2.AvailableSpace - GetDirSize(Form2.USBDrive & "SeldaVik\") > 10000000 Then
                         SpaceOK = False
                         OK = True
                     End If
@@ -283,10 +284,11 @@ Partial Public Class Scorebord
         WriteOnDisk = True
         ' From here on, USBDrive points at the match-data folder inside the results folder, not
         ' the drive root. Later paths, including USBRunningGame, build on it.
-        Form2.USBDrive &= "ZALDEREN-Uitslagen\" & "Wedstrijddata\"
+        Form2.USBDrive &= "SeldaVik\" & "Wedstrijddata\"
         Try
             ' Creating and deleting an empty probe file tests write access. If it fails, the error
             ' is swallowed and the label keeps its searching text.
+            Directory.CreateDirectory(Form2.USBDrive)
             If Not IO.File.Exists(Form2.USBDrive & "$$$.$$$") Then
                 Using writer As IO.StreamWriter = New IO.StreamWriter(Form2.USBDrive & "$$$.$$$")
                 End Using

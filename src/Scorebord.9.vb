@@ -7,8 +7,6 @@ Imports Newtonsoft.Json
 Partial Public Class Scorebord
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function SetCursorPos Lib "user32" (ByVal X As Integer, ByVal Y As Integer) As Integer
-    Public Declare Function GetKeyState Lib "user32" (ByVal ByValnVirtKey As Integer) As Short
 
     Private Sub afsluiten_Click(sender As Object, e As EventArgs) Handles Afsluiten.Click
         CloseScorebord()

@@ -350,7 +350,7 @@ Public Class SpelersAanpassen
                 ' 28-02-2012: zie omschrijving hierboven
                 For i = 1 To 7
                     If Form2.UitPloegSpelers(i) <> "" And Form2.UitPloegSpelers(i) = tmp(1) Then
-                        If Form2.UitPloegSpelersTSP(i) < Form2.MinimimumTSPA(TevervangenSpelerPlaats) Then
+                        If Form2.UitPloegSpelersTSP(i) < Form2.MinimimumTSPB(TevervangenSpelerPlaats) Then
                             orgtsp(1) = MinimumTSP
                         Else
                             orgtsp(1) = Form2.UitPloegSpelersTSP(i)
@@ -358,7 +358,7 @@ Public Class SpelersAanpassen
                         min(1) = True
                     End If
                     If Form2.UitPloegSpelers(i) <> "" And Form2.UitPloegSpelers(i) = tmp(2) Then
-                        If Form2.UitPloegSpelersTSP(i) < Form2.MinimimumTSPA(TevervangenSpelerPlaats) Then
+                        If Form2.UitPloegSpelersTSP(i) < Form2.MinimimumTSPB(TevervangenSpelerPlaats) Then
                             orgtsp(2) = MinimumTSP
                         Else
                             orgtsp(2) = Form2.UitPloegSpelersTSP(i)
@@ -366,7 +366,7 @@ Public Class SpelersAanpassen
                         min(2) = True
                     End If
                     If Form2.UitPloegSpelers(i) <> "" And Form2.UitPloegSpelers(i) = tmp(3) Then
-                        If Form2.UitPloegSpelersTSP(i) < Form2.MinimimumTSPA(TevervangenSpelerPlaats) Then
+                        If Form2.UitPloegSpelersTSP(i) < Form2.MinimimumTSPB(TevervangenSpelerPlaats) Then
                             orgtsp(3) = MinimumTSP
                         Else
                             orgtsp(3) = Form2.UitPloegSpelersTSP(i)
@@ -463,10 +463,10 @@ Public Class SpelersAanpassen
                             VervangSpeler3.BackColor = Color.OrangeRed : WarningColor(3) = True
                         End If
                     Case 4
-                        If min(1) = True And Val(PNT1.Text) < Val(Form2.TSPST4.Text) Then
+                        If min(1) = True And Val(PNT1.Text) < Val(Form2.TSPST3.Text) Then
                             VervangSpeler1.BackColor = Color.OrangeRed : WarningColor(1) = True
                         End If
-                        If min(2) = True And Val(PNT2.Text) < Val(Form2.TSPST4.Text) Then
+                        If min(2) = True And Val(PNT2.Text) < Val(Form2.TSPST3.Text) Then
                             VervangSpeler2.BackColor = Color.OrangeRed : WarningColor(2) = True
                         End If
                         If min(3) = True And (maxA < Form2.MinimimumTSPA(4) Or Val(PNT3.Text) < Val(Form2.TSPST3.Text)) Then
@@ -476,13 +476,13 @@ Public Class SpelersAanpassen
             Else
                 Select Case TevervangenSpelerPlaats
                     Case 1
-                        If min(1) = True And (maxB > Form2.MinimimumTSPA(2) Or Val(PNT1.Text) > Val(Form2.TSPSB2.Text)) Then
+                        If min(1) = True And (maxB > Form2.MinimimumTSPB(2) Or Val(PNT1.Text) > Val(Form2.TSPSB2.Text)) Then
                             VervangSpeler1.BackColor = Color.OrangeRed : WarningColor(1) = True
                         End If
-                        If min(2) = True And (maxB > Form2.MinimimumTSPA(2) Or Val(PNT2.Text) > Val(Form2.TSPSB2.Text)) Then
+                        If min(2) = True And (maxB > Form2.MinimimumTSPB(2) Or Val(PNT2.Text) > Val(Form2.TSPSB2.Text)) Then
                             VervangSpeler2.BackColor = Color.OrangeRed : WarningColor(2) = True
                         End If
-                        If min(3) = True And (maxB > Form2.MinimimumTSPA(2) Or Val(PNT3.Text) > Val(Form2.TSPSB2.Text)) Then
+                        If min(3) = True And (maxB > Form2.MinimimumTSPB(2) Or Val(PNT3.Text) > Val(Form2.TSPSB2.Text)) Then
                             VervangSpeler3.BackColor = Color.OrangeRed : WarningColor(3) = True
                         End If
                     Case 2
@@ -506,10 +506,10 @@ Public Class SpelersAanpassen
                             VervangSpeler3.BackColor = Color.OrangeRed : WarningColor(3) = True
                         End If
                     Case 4
-                        If min(1) = True And Val(PNT1.Text) < Val(Form2.TSPSB4.Text) Then
+                        If min(1) = True And Val(PNT1.Text) < Val(Form2.TSPSB3.Text) Then
                             VervangSpeler1.BackColor = Color.OrangeRed : WarningColor(1) = True
                         End If
-                        If min(2) = True And Val(PNT2.Text) < Val(Form2.TSPSB4.Text) Then
+                        If min(2) = True And Val(PNT2.Text) < Val(Form2.TSPSB3.Text) Then
                             VervangSpeler2.BackColor = Color.OrangeRed : WarningColor(2) = True
                         End If
                         If min(3) = True And (maxB < Form2.MinimimumTSPB(4) Or Val(PNT3.Text) < Val(Form2.TSPSB3.Text)) Then

@@ -1,0 +1,36 @@
+' Dialog7: one-button message (Label1, "Okay"). With Kader, Label1 sits inside a frame of the form's colour.
+Public Class Dialog7
+    Friend Kader As Boolean = False
+    Private Declare Function SetCursorPos Lib "user32" (ByVal X As Integer, ByVal Y As Integer) As Integer
+
+    Private Sub me_keyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        e.SuppressKeyPress = True
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.B Then OK_Button.PerformClick()
+    End Sub
+
+    Private Sub Dialog7_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim v As Single = Scorebord.Verhh
+        Dim rand As Integer = If(Kader, 12 * v, 0)
+        Me.Cursor = Form2.cur
+        ' The caller's Width is kept and only scaled.
+        Me.Width *= v
+        With Label1
+            .AutoSize = False
+            .TextAlign = ContentAlignment.MiddleCenter
+            .Font = New Font(.Font.FontFamily, .Font.Size * v)
+            .Width = Me.Width - 2 * rand
+            ' Long texts wrap: the label grows to the wrapped height.
+            .Height = Math.Max(60 * v, TextRenderer.MeasureText(.Text, .Font, New Size(.Width - 10, 0), TextFormatFlags.WordBreak).Height + 20 * v)
+            .Location = New Point(rand, If(Kader, rand, 20 * v))
+        End With
+        With OK_Button
+            .Size = New Size(129 * v, 62 * v)
+            .Font = New Font(.Font.FontFamily, .Height * 0.4)
+            .Location = New Point((Me.Width - .Width) / 2, Label1.Bottom + 20 * v)
+        End With
+        Me.Height = OK_Button.Bottom + 20 * v
+        Me.Location = New Point((Screen.PrimaryScreen.Bounds.Width - Width) / 2 - 4, (Screen.PrimaryScreen.Bounds.Height - Height) / 2)
+        Me.AcceptButton = OK_Button
+        SetCursorPos(Left + Width / 2, Top + OK_Button.Top + OK_Button.Height / 2)
+    End Sub
+End Class

@@ -1,0 +1,48 @@
+/* Stand-in for Windows' user32.dll and kernel32.dll, for the functions GalroFen declares.
+   Mono maps "user32" and "kernel32" to this library through the dllmap entries of App.config.
+   There is no Windows desktop here, so each call keeps the state that Windows would keep
+   (cursor display counter, NumLock toggle, cursor position, execution state) and answers from it;
+   what only a Windows window could do (scrolling, locking redraw, app commands) is accepted and ignored. */
+#include <stdint.h>
+
+static int cursor_count = 0;          /* the cursor shows while this is 0 or more */
+static int numlock_on = 1;
+static int cursor_x = 0, cursor_y = 0;
+static uint32_t execution_state = 0x80000000u; /* ES_CONTINUOUS */
+
+int ShowCursor(int show) { return show ? ++cursor_count : --cursor_count; }
+
+/* Low bit: the toggle state; only NumLock (0x90) is tracked. */
+short GetKeyState(int vk) { return (short)(vk == 0x90 ? numlock_on : 0); }
+
+short GetAsyncKeyState(int vk) { (void)vk; return 0; }
+
+/* A key press (flags without KEYEVENTF_KEYUP = 2) of NumLock flips its toggle. */
+void keybd_event(uint8_t vk, uint8_t scan, int64_t flags, int64_t extra)
+{
+    (void)scan; (void)extra;
+    if (vk == 0x90 && !(flags & 2)) numlock_on = !numlock_on;
+}
+
+int SetCursorPos(int x, int y) { cursor_x = x; cursor_y = y; return 1; }
+
+typedef struct { int32_t x, y; } POINT;
+int64_t GetCursorPos(POINT *p) { p->x = cursor_x; p->y = cursor_y; return 1; }
+
+void mouse_event(int64_t flags, int64_t dx, int64_t dy, int64_t buttons, int64_t extra)
+{
+    (void)flags; (void)dx; (void)dy; (void)buttons; (void)extra;
+}
+
+int LockWindowUpdate(void *hwnd) { (void)hwnd; return 1; }
+int HideCaret(int hwnd) { (void)hwnd; return 1; }
+void *SendMessageW(void *hwnd, int msg, void *wparam, void *lparam) { (void)hwnd; (void)msg; (void)wparam; (void)lparam; return 0; }
+int SendMessageA(void *hwnd, int msg, int wparam, int lparam) { (void)hwnd; (void)msg; (void)wparam; (void)lparam; return 0; }
+
+/* kernel32: keeps the flags set with ES_CONTINUOUS and returns the previous state. */
+uint32_t SetThreadExecutionState(uint32_t flags)
+{
+    uint32_t previous = execution_state;
+    if (flags & 0x80000000u) execution_state = flags;
+    return previous;
+}

@@ -1,0 +1,18 @@
+Imports System.IO
+Imports Xunit
+
+Public Class StartTests
+    ' The start page as the program opens it: Form2 through My.Forms, with its Load.
+    <Fact>
+    Public Sub StartPageLoadsItsDataFolderAndGames()
+        Run(Sub() GalroFen.My.MyProject.Forms.Form2.Show())
+        Wait(500)
+        Run(Sub()
+                Dim Page = GalroFen.My.MyProject.Forms.Form2
+                Assert.True(Directory.Exists(Environ("SystemDrive") & "/SeldaVik/Wedstrijddata"))
+                Assert.Equal(Environ("SystemDrive") & "\SeldaVik\Wedstrijddata\", Page.iniDir)
+                Assert.Contains(Now.ToString("dd-MM-yyyy"), Page.Datum.Text)
+                Assert.True(Page.W1.Enabled And Page.W2.Enabled And Page.W3.Enabled And Page.W4.Enabled)
+            End Sub)
+    End Sub
+End Class
