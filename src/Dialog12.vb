@@ -6,6 +6,7 @@ Public Class Dialog12
     Friend OpenPloegnaam As String = ""
     Friend VervangPloegNr As Integer = 0
     Private Adres(9) As TextBox
+    Private Geannuleerd As Boolean = False
 
     ' File format: per team a block of BlokLengte lines: team name, SMTP server, port, SSL
     ' ("True"/"False"), sender, password, E-mail 1 to 9.
@@ -45,6 +46,27 @@ Public Class Dialog12
     Friend Shared Function PloegIndex(Ploegen As List(Of String()), Naam As String) As Integer
         Return Ploegen.FindIndex(Function(b) String.Equals(Trim(b(0)), Trim(Naam), StringComparison.OrdinalIgnoreCase))
     End Function
+
+    ''' <summary>
+    ''' Dialog22's Annuleren (and the clean-up on a USB removal) dispose this dialog while it is
+    ''' shown. Under Mono a modal loop whose form lost its window never ends, so while shown a
+    ''' Dispose only cancels and closes; the caller's Dispose after ShowDialog frees it.
+    ''' </summary>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso Modal AndAlso Visible Then
+            If Not Geannuleerd Then
+                Geannuleerd = True
+                Me.DialogResult = DialogResult.Cancel
+                Me.Close()
+            End If
+            Return
+        End If
+        Try
+            If disposing AndAlso components IsNot Nothing Then components.Dispose()
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
 
     Sub GetDriveSerialNumber()
         Try
@@ -193,8 +215,8 @@ Public Class Dialog12
             Dialog22.Ploeg3.Text = Ploegen(2)(0)
             Dim Keuze = Dialog22.ShowDialog()
             Dialog22.Dispose()
-            ' Annuleren in Dialog22 has disposed this dialog: nothing is saved.
-            If IsDisposed OrElse Keuze <> DialogResult.OK OrElse VervangPloegNr < 1 OrElse VervangPloegNr > MaxPloegen Then Exit Sub
+            ' Annuleren in Dialog22 has disposed (closed) this dialog: nothing is saved.
+            If Geannuleerd OrElse IsDisposed OrElse Keuze <> DialogResult.OK OrElse VervangPloegNr < 1 OrElse VervangPloegNr > MaxPloegen Then Exit Sub
             Nr = VervangPloegNr - 1
         End If
 

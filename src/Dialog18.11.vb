@@ -318,7 +318,7 @@ Partial Public Class Dialog18
 
             PuT1.BackColor = Bcolor
 
-            If Comp = "VALVOTO" And TPloegOkay = True Then
+            If Comp = "KVA" And TPloegOkay = True Then
                 GetVALVOTOTotalA()
             End If
 
@@ -384,7 +384,7 @@ Partial Public Class Dialog18
 
             PuT2.BackColor = Bcolor
 
-            If Comp = "VALVOTO" And TPloegOkay = True Then
+            If Comp = "KVA" And TPloegOkay = True Then
                 GetVALVOTOTotalA()
             End If
 
@@ -453,7 +453,7 @@ Partial Public Class Dialog18
             End If
 
             PuT3.BackColor = Bcolor
-            If Comp = "VALVOTO" And TPloegOkay = True Then
+            If Comp = "KVA" And TPloegOkay = True Then
                 GetVALVOTOTotalA()
             End If
         End If
@@ -518,7 +518,7 @@ Partial Public Class Dialog18
                 PuT4.Text = EditedTSP
             End If
             PuT4.BackColor = Bcolor
-            If Comp = "VALVOTO" And TPloegOkay = True Then
+            If Comp = "KVA" And TPloegOkay = True Then
                 GetVALVOTOTotalA()
             End If
 
@@ -584,7 +584,7 @@ Partial Public Class Dialog18
             End If
             PuT5.BackColor = Bcolor
 
-            If Comp = "VALVOTO" And TPloegOkay = True Then
+            If Comp = "KVA" And TPloegOkay = True Then
                 GetVALVOTOTotalA()
             End If
 

@@ -1,10 +1,9 @@
-' Dialog18.GetVALVOTOTotalA: the team-total check of the home team for a "VALVOTO" competition.
+' Dialog18.GetVALVOTOTotalA: the team-total check of the home team after a points edit on rows 1 to
+' 5 of a cup match (VALVOTO, the cup's older name; its callers test Comp = "KVA" as PuT6/PuT7 do).
 Partial Public Class Dialog18
     ''' <summary>
     ''' The rule is the one of GetKVATotalA: the points of the four selected home players against
-    ''' MinTSPT(5). For a competition other than KVA, MinTSPT was loaded from the Minimum_TSP row of
-    ''' the competition's short name, so this is VALVOTO's own minimum. Loading shows TotMinimumA
-    ''' only for KVA, so it is shown here next to MinimumA.
+    ''' MinTSPT(5), the KVA total of Minimum_TSP.json.
     ''' </summary>
     Sub GetVALVOTOTotalA()
         GetKVATotalA()

@@ -59,11 +59,12 @@ Partial Public Class Form2
             End If
 
             ' DriveInfo.Name ends with a backslash, such as "E:\", which matches the form USBDrive
-            ' is given above.
+            ' is given above; the free space is that of the drive USBDrive lies on (the last, deepest
+            ' mount whose name starts it where drives are folders, as under Mono).
             For Each disk1 As System.IO.DriveInfo In My.Computer.FileSystem.Drives
                 If disk1.IsReady = True Then
 
-                    If disk1.Name = USBDrive Then
+                    If USBDrive.StartsWith(disk1.Name) Then
                         AvailableSpace = disk1.AvailableFreeSpace
                         ' 100000000 bytes is 100 MB. Below that, the margin check further down
                         ' decides whether the drive stays.

@@ -51,16 +51,17 @@ Partial Public Class Form2
             BeginControlekeyPressed = False
         ElseIf LLokaal.Focused = True And BeginControlekeyPressed = True And e.KeyCode = Keys.O Then
             'Opstarten met Windows aan of uit instellen
-            If Not File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Startup) + "\Scorebord ZALDEREN.lnk") Then
+            ' Windows' start-up folder, built from ApplicationData: Mono's Startup special folder is empty.
+            If Not File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Microsoft\Windows\Start Menu\Programs\Startup\Scorebord ZALDEREN.lnk") Then
 
                 ' A startup shortcut under the other name is removed first, so that only one entry
                 ' starts the program. A failed delete is ignored and the new shortcut is still
                 ' created.
-                If File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Startup) + "\Biljart Scorebord.lnk") Then
+                If File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Microsoft\Windows\Start Menu\Programs\Startup\Biljart Scorebord.lnk") Then
                     Dim fso As Scripting.FileSystemObject
                     fso = New Scripting.FileSystemObject
                     Try
-                        fso.DeleteFile(Environment.GetFolderPath(Environment.SpecialFolder.Startup) + "\Biljart Scorebord.lnk", True)
+                        fso.DeleteFile(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Microsoft\Windows\Start Menu\Programs\Startup\Biljart Scorebord.lnk", True)
                     Catch ex As Exception
 
                     End Try
@@ -70,7 +71,7 @@ Partial Public Class Form2
                     ' WScript.Shell is late bound. WindowStyle 1 starts the target in a normal
                     ' window.
                     Dim wShobj = CreateObject("WScript.Shell")
-                    Dim shortcut = wShobj.CreateShortcut(Environment.GetFolderPath(Environment.SpecialFolder.Startup) + "\Scorebord ZALDEREN.lnk")
+                    Dim shortcut = wShobj.CreateShortcut(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Microsoft\Windows\Start Menu\Programs\Startup\Scorebord ZALDEREN.lnk")
                     shortcut.TargetPath = Application.StartupPath + "\GalroFen.exe"
                     shortcut.WindowStyle = 1
 
@@ -93,7 +94,7 @@ Partial Public Class Form2
 
                     ' Deleting the existing shortcut turns start with Windows off, so this key
                     ' toggles the setting.
-                    fso.DeleteFile(Environment.GetFolderPath(Environment.SpecialFolder.Startup) + "\Scorebord ZALDEREN.lnk", True)
+                    fso.DeleteFile(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Microsoft\Windows\Start Menu\Programs\Startup\Scorebord ZALDEREN.lnk", True)
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
                 End Try

@@ -46,7 +46,7 @@ Partial Public Class Form3
         ' saved.
         Zwart.BringToFront()
         b.SetResolution(300, 300)
-        Panel1.DrawToBitmap(b, Panel1.ClientRectangle)
+        Afbeelding.DrawToBitmap(Panel1, b, Panel1.ClientRectangle)
         Dim m As String
         Dim BestandNaamBasis As String
         ' The team names go into the file name. Characters that Windows forbids in file names are
@@ -244,8 +244,10 @@ Partial Public Class Form3
             End Try
         End If
         ' Saving happens only after the old file was cleared out of the way.
+        ' GDI+ opens the file itself, so the path gets this system's separators (MONO_IOMAP does
+        ' not reach it).
         If BestandVerwijderFout = False Then
-            b.Save(m, Imaging.ImageFormat.Png)
+            b.Save(m.Replace("\"c, IO.Path.DirectorySeparatorChar), Imaging.ImageFormat.Png)
             Afdruk1 = m
         End If
 
@@ -256,12 +258,12 @@ Partial Public Class Form3
             b = New Bitmap(Panel2.Width, Panel2.Height)
             Zwart2.BringToFront()
             b.SetResolution(300, 300)
-            Panel2.DrawToBitmap(b, Panel2.ClientRectangle)
+            Afbeelding.DrawToBitmap(Panel2, b, Panel2.ClientRectangle)
             m = Form2.UserMap & BestandNaamBasis & " Deel 2" & ".png"
 
             Afdruk2 = m
             If BestandVerwijderFoutC = False Then
-                b.Save(m, Imaging.ImageFormat.Png)
+                b.Save(m.Replace("\"c, IO.Path.DirectorySeparatorChar), Imaging.ImageFormat.Png)
                 Afdruk2 = m
             End If
 

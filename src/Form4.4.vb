@@ -86,10 +86,10 @@ Partial Public Class Form4
         Drinf = Dialog12.Dnr
 
         ' If a picture fails to load, the image already in the picture box stays. Only a message
-        ' is shown.
+        ' is shown. GDI+ opens the file itself, so the path gets this system's separators.
         Try
             If System.IO.File.Exists(Form2.UserMap & "Settings\Reclame\Reclame1.Png") = True Then
-                Me.PictureBox1.Image = Image.FromFile(Form2.UserMap & "Settings\Reclame\Reclame1.Png")
+                Me.PictureBox1.Image = Image.FromFile((Form2.UserMap & "Settings\Reclame\Reclame1.Png").Replace("\"c, IO.Path.DirectorySeparatorChar))
             End If
         Catch
             MsgBox("Onbekende fout in Reclame1.png." & vbNewLine & "De interne afbeelding wordt geladen.")
@@ -97,7 +97,7 @@ Partial Public Class Form4
 
         Try
             If File.Exists(Form2.UserMap & "Settings\Reclame\Reclame2.Png") = True Then
-                Me.PictureBox2.Image = Image.FromFile(Form2.UserMap & "Settings\Reclame\Reclame2.Png")
+                Me.PictureBox2.Image = Image.FromFile((Form2.UserMap & "Settings\Reclame\Reclame2.Png").Replace("\"c, IO.Path.DirectorySeparatorChar))
             End If
         Catch
             MsgBox("Onbekende fout in Reclame2.png." & vbNewLine & "De interne afbeelding wordt geladen.")
@@ -105,7 +105,7 @@ Partial Public Class Form4
 
         Try
             If File.Exists(Form2.UserMap & "Settings\Reclame\Reclame3.Png") = True Then
-                Me.PictureBox3.Image = Image.FromFile(Form2.UserMap & "Settings\Reclame\Reclame3.Png")
+                Me.PictureBox3.Image = Image.FromFile((Form2.UserMap & "Settings\Reclame\Reclame3.Png").Replace("\"c, IO.Path.DirectorySeparatorChar))
             End If
         Catch
             MsgBox("Onbekende fout in Reclame3.png." & vbNewLine & "De interne afbeelding wordt geladen.")

@@ -104,11 +104,11 @@ Partial Public Class Form4
             ' This only sets the DPI stored in the file. The pixel size stays Panel1.Width by
             ' Panel1.Height.
             bitmap1.SetResolution(300, 300)
-            Panel1.DrawToBitmap(bitmap1, Panel1.ClientRectangle)
+            Afbeelding.DrawToBitmap(Panel1, bitmap1, Panel1.ClientRectangle)
             Try
                 ' A failed save is ignored here, but printing later opens this same path as
-                ' Afdrukpagina.
-                bitmap1.Save(SamenvattingsBlad, Imaging.ImageFormat.Png)
+                ' Afdrukpagina. GDI+ opens the file itself, so the path gets this system's separators.
+                bitmap1.Save(SamenvattingsBlad.Replace("\"c, IO.Path.DirectorySeparatorChar), Imaging.ImageFormat.Png)
             Catch
             End Try
             Zwart2.SendToBack()

@@ -51,7 +51,10 @@ Partial Public Class Form4
                                 ' has the same root form ("E:\") as the removable list.
                                 Dim judy = drives.FirstOrDefault(Function(dr) dr.Name.StartsWith($"{volumename}"))
                                 If ((TryCast(disk("MediaType"), String)).ToLowerInvariant.Contains("external")) Then
-                                    DriveArrayUSB(TeL) = judy.Name
+                                    ' Under Mono a drive is named by its mount point, and an external
+                                    ' disk whose root is a folder has no DriveInfo: its root is then
+                                    ' that folder.
+                                    DriveArrayUSB(TeL) = If(judy IsNot Nothing, judy.Name, volumename & IO.Path.DirectorySeparatorChar)
                                     USBStick = True
                                     TeL = TeL + 1
                                 End If
@@ -88,8 +91,9 @@ Partial Public Class Form4
                 Try
                     ' Cuts the chosen path to its root, for example "E:\DATA" becomes "E:\". A
                     ' path shorter than three characters keeps its full value and matches no
-                    ' entry.
-                    s = s(0) & s(1) & s(2)
+                    ' entry. A root longer than a drive letter (a folder, under Mono) is cut
+                    ' to, as it is listed.
+                    s = If(DriveArrayUSB.FirstOrDefault(Function(r) r <> "" AndAlso (s & IO.Path.DirectorySeparatorChar).StartsWith(UCase(r))), s(0) & s(1) & s(2))
                 Catch
                 End Try
                 For i = 0 To TeL
@@ -111,7 +115,7 @@ Partial Public Class Form4
                 ' Folders inside the user folder are refused even on an allowed drive. The
                 ' appended "\" lets the user folder itself match when UserMap ends with a
                 ' separator.
-                If InStr(UCase(FolderBrowserDialog1.SelectedPath & "\"), UCase(Form2.UserMap)) = 1 Then
+                If InStr(UCase(FolderBrowserDialog1.SelectedPath & IO.Path.DirectorySeparatorChar), UCase(Form2.UserMap).Replace("\"c, IO.Path.DirectorySeparatorChar)) = 1 Then
                     Dialog15.ShowDialog()
                     Dialog15.Dispose()
                     Button3.Enabled = True

@@ -487,9 +487,10 @@ Partial Public Class Form4
                         End If
                     End If
 
-                    ' "naar een ontvanger" matches only Dutch message text. The dialog appears
-                    ' only when there was more than one recipient.
-                    If InStr(ex.Message, "5.1.1") > 0 Or InStr(ex.Message, "naar een ontvanger") > 0 Then
+                    ' "naar een ontvanger" matches only Dutch message text, "failed recipients" is
+                    ' Mono's (which then sends to no one). The dialog appears only when there was
+                    ' more than one recipient.
+                    If InStr(ex.Message, "5.1.1") > 0 Or InStr(ex.Message, "naar een ontvanger") > 0 Or InStr(ex.Message, "failed recipients") > 0 Then
                         SendOK = True
                         If MailMsg.To.Count > 1 Then
                             Dialog13.Bigger = True

@@ -58,7 +58,8 @@ Partial Public Class Scorebord
             If Not Form2.USBDrive = "" Then Form2.DriveISHDD = True
             For Each aa As System.IO.DriveInfo In My.Computer.FileSystem.Drives '16-10-2021 pointer voor drivecheck toegevoegd
                 If aa.IsReady Then
-                    If aa.Name = Form2.USBDrive Then
+                    ' The drive Form2.USBDrive lies on (a mount folder under Mono; see Form2.USBDrivecheck).
+                    If Form2.USBDrive.StartsWith(aa.Name) Then
                         Form2.AvailableSpace = aa.AvailableFreeSpace
                         ' Here SpaceOK becomes True when free space is below 100,000,000 bytes.
                         ' The block after the drive loop treats True as a low-space case needing

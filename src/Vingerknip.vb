@@ -40,11 +40,12 @@ Public Class Vingerknip
     End Sub
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
-        ' Raises the counter back to 0 or above so the cursor shows again before the form is
-        ' disposed.
+        ' Raises the counter back to 0 or above so the cursor shows again before the form
+        ' closes. Close, as Varken does, ends ShowDialog (the caller disposes the form); a Dispose
+        ' here left the scoreboard disabled under Mono.
         While Form2.MouseStatus < 0
             Form2.MouseStatus = Form2.ShowCursor(-1)
         End While
-        Me.Dispose()
+        Me.Close()
     End Sub
 End Class

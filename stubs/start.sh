@@ -4,10 +4,8 @@
 set -u
 top=$(cd "$(dirname "$0")/.." && pwd)
 . "$top/stubs/env.sh"
+. "$top/stubs/services.sh"
 exe="$top/src/bin/Release/net48/GalroFen.exe"
 [ -f "$exe" ] || dotnet build "$top/src/GalroFen.vbproj" -c Release -nologo -v q || exit 1
 cd "$(dirname "$exe")"
-if [ -z "${DISPLAY:-}" ]; then
-  exec xvfb-run -a -s "-screen 0 1600x900x24" mono GalroFen.exe "$@"
-fi
-exec mono GalroFen.exe "$@"
+on_display mono GalroFen.exe "$@"

@@ -5,10 +5,8 @@ Public Class StartTests
     ' The start page as the program opens it: Form2 through My.Forms, with its Load.
     <Fact>
     Public Sub StartPageLoadsItsDataFolderAndGames()
-        Run(Sub() GalroFen.My.MyProject.Forms.Form2.Show())
-        Wait(500)
+        Dim Page = StartPage()
         Run(Sub()
-                Dim Page = GalroFen.My.MyProject.Forms.Form2
                 Assert.True(Directory.Exists(Environ("SystemDrive") & "/SeldaVik/Wedstrijddata"))
                 Assert.Equal(Environ("SystemDrive") & "\SeldaVik\Wedstrijddata\", Page.iniDir)
                 Assert.Contains(Now.ToString("dd-MM-yyyy"), Page.Datum.Text)

@@ -5,12 +5,11 @@ set -u
 cd "$(dirname "$0")/.."
 dotnet build tests/GalroFen.Tests.vbproj -c Release -nologo -v q || exit 1
 # Each run starts from empty data folders.
-export SystemDrive=$(mktemp -d)/C XDG_DATA_HOME=$(mktemp -d)
+export SystemDrive=$(mktemp -d)/C XDG_DATA_HOME=$(mktemp -d) XDG_CONFIG_HOME=$(mktemp -d)
 . stubs/env.sh
+. stubs/services.sh
 cd tests/bin/Release/net48
 # The runner is started from the program's folder, so that Application.StartupPath is that folder.
 cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.{console.exe,console.exe.config,runner.*.dll} .
-if [ -z "${DISPLAY:-}" ]; then
-  exec xvfb-run -a -s "-screen 0 1600x900x24" mono xunit.console.exe GalroFen.Tests.dll -noshadow -parallel none "$@"
-fi
-exec mono xunit.console.exe GalroFen.Tests.dll -noshadow -parallel none "$@"
+# The whole run is bounded, so that a hang cannot hold CI.
+on_display timeout 2400 mono xunit.console.exe GalroFen.Tests.dll -noshadow -noappdomain -parallel none "$@"

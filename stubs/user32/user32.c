@@ -2,7 +2,8 @@
    Mono maps "user32" and "kernel32" to this library through the dllmap entries of App.config.
    There is no Windows desktop here, so each call keeps the state that Windows would keep
    (cursor display counter, NumLock toggle, cursor position, execution state) and answers from it;
-   what only a Windows window could do (scrolling, locking redraw, app commands) is accepted and ignored. */
+   what only a Windows window could do (scrolling, locking redraw) is accepted and ignored.
+   The volume commands of WM_APPCOMMAND go to the audio device stand-in (stubs/NAudio). */
 #include <stdint.h>
 
 static int cursor_count = 0;          /* the cursor shows while this is 0 or more */
@@ -36,7 +37,18 @@ void mouse_event(int64_t flags, int64_t dx, int64_t dy, int64_t buttons, int64_t
 
 int LockWindowUpdate(void *hwnd) { (void)hwnd; return 1; }
 int HideCaret(int hwnd) { (void)hwnd; return 1; }
-void *SendMessageW(void *hwnd, int msg, void *wparam, void *lparam) { (void)hwnd; (void)msg; (void)wparam; (void)lparam; return 0; }
+/* Windows hands WM_APPCOMMAND (0x319) on to the system, which acts on the command in the high
+   word of lParam (8 mute, 9 volume down, 10 volume up) at its audio device. Here that device is
+   the NAudio stand-in, which gives its handler when the program first opens it. */
+static void (*app_command)(int) = 0;
+void SetAppCommandHandler(void (*handler)(int)) { app_command = handler; }
+
+void *SendMessageW(void *hwnd, int msg, void *wparam, void *lparam)
+{
+    (void)hwnd; (void)wparam;
+    if (msg == 0x319 && app_command) app_command((int)(((intptr_t)lparam >> 16) & 0x0fff));
+    return 0;
+}
 int SendMessageA(void *hwnd, int msg, int wparam, int lparam) { (void)hwnd; (void)msg; (void)wparam; (void)lparam; return 0; }
 
 /* kernel32: keeps the flags set with ES_CONTINUOUS and returns the previous state. */
