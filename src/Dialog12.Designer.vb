@@ -191,7 +191,7 @@ Partial Class Dialog12
         Me.ShowIcon = False
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "E-mail settings"
+        Me.Text = "E-mail instellingen"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

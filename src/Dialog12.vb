@@ -180,10 +180,6 @@ Public Class Dialog12
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
-    Private Shared Function AdresGeldig(Tekst As String) As Boolean
-        Return System.Text.RegularExpressions.Regex.IsMatch(Tekst, "^([0-9a-zA-Z]([-\.\w]*[0-9a-zA-Z])*@([0-9a-zA-Z][-\w]*[0-9a-zA-Z]\.)+[a-zA-Z]{2,9})$")
-    End Function
-
     Private Sub Melding(Tekst1 As String, Tekst2 As String, Veld As Control)
         Dialog13.Label1.Text = Tekst1
         Dialog13.Label2.Text = Tekst2
@@ -199,7 +195,7 @@ Public Class Dialog12
             Exit Sub
         End If
         For Each Veld In (New TextBox() {Afzender}).Concat(Adres.Skip(1))
-            If Veld.Text.Trim <> "" AndAlso Not AdresGeldig(Veld.Text.Trim) Then
+            If Veld.Text.Trim <> "" AndAlso Not Form4.EmailAddressCheck(Veld.Text.Trim) Then
                 Melding("Ongeldig E-mail adres", Veld.Text.Trim, Veld)
                 Exit Sub
             End If

@@ -1,5 +1,5 @@
 ' Dialog18.GetVALVOTOTotalA: the team-total check of the home team after a points edit on rows 1 to
-' 5 of a cup match (VALVOTO, the cup's older name; its callers test Comp = "KVA" as PuT6/PuT7 do).
+' 5 of a cup match (Comp = "KVA"; its callers test that as PuT6/PuT7 do).
 Partial Public Class Dialog18
     ''' <summary>
     ''' The rule is the one of GetKVATotalA: the points of the four selected home players against
@@ -7,6 +7,5 @@ Partial Public Class Dialog18
     ''' </summary>
     Sub GetVALVOTOTotalA()
         GetKVATotalA()
-        TotMinimumA.Visible = True
     End Sub
 End Class

@@ -1,4 +1,5 @@
 ' Dialog3: Ja/Nee question in two lines (Label1, Label2). Ja returns OK, Nee (the default) Cancel.
+' Dialog4, 5, 6 and 8 inherit it with their own texts and sizes; Dialog4's Label2 is empty: one line.
 Public Class Dialog3
     Private SetOK As Boolean
     Private Declare Function SetCursorPos Lib "user32" (ByVal X As Integer, ByVal Y As Integer) As Integer
@@ -44,8 +45,9 @@ Public Class Dialog3
         Me.Width *= v
         Label1.Font = New Font(Label1.Font.FontFamily, Label1.Font.Size * v)
         Label2.Font = Label1.Font
-        Label1.SetBounds(0, 15 * v, Width, 50 * v)
-        Label2.SetBounds(0, Label1.Bottom, Width, 50 * v)
+        Dim EenRegel As Boolean = Label2.Text = ""
+        Label1.SetBounds(0, If(EenRegel, 25, 15) * v, Width, If(EenRegel, 60, 50) * v)
+        Label2.SetBounds(0, Label1.Bottom, Width, If(EenRegel, 0, 50) * v)
         OK_Button.Size = New Size(120 * v, 50 * v)
         OK_Button.Font = New Font(OK_Button.Font.FontFamily, OK_Button.Height * 0.5)
         Cancel_Button.Size = OK_Button.Size

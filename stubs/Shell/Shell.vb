@@ -1,5 +1,5 @@
-' Stand-ins for Windows' COM classes WScript.Shell (Windows Script Host) and Shell.Application
-' (Explorer), found by CreateObject through their ProgId. Only the members that GalroFen calls.
+' Stand-in for Windows' COM class WScript.Shell (Windows Script Host), found by CreateObject
+' through its ProgId. Only the members that GalroFen calls.
 Imports System.Runtime.InteropServices
 
 <ProgId("WScript.Shell")>
@@ -17,12 +17,4 @@ Public Class WshShortcut
     Public Sub Save()
         IO.File.WriteAllText(FullName, "[Desktop Entry]" & vbLf & "Type=Application" & vbLf & "Exec=" & TargetPath & vbLf & "WindowStyle=" & WindowStyle & vbLf)
     End Sub
-End Class
-
-' There is no Explorer here, so no shell window is open.
-<ProgId("Shell.Application")>
-Public Class ShellApplication
-    Public Function Windows() As Collections.ArrayList
-        Return New Collections.ArrayList
-    End Function
 End Class
