@@ -218,10 +218,12 @@ Partial Public Class Form2
         If m.Msg <> &HA3 Then
             MyBase.WndProc(m)
 
-            If Form3.Visible = True And Form4.Visible = False Then
+            ' Not while a dialog is open (Mono disables the forms then): on Windows the dialog is
+            ' owned by the form that opened it and stays above it, under Mono it would go under it.
+            If Form3.Visible = True And Form4.Visible = False And Enabled Then
                 Application.DoEvents()
                 Form3.TopMost = True
-            ElseIf Form4.Visible = True Then
+            ElseIf Form4.Visible = True And Enabled Then
                 Form4.TopMost = True
             End If
             If DoDiskBackup = True Then DiskBackUpTimer.Start()

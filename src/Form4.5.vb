@@ -148,8 +148,11 @@ Partial Public Class Form4
         Dim img As Image = Image.FromStream(fs)
         Form2.UitslagAfgedrukt = False
         ' The image is stretched to the page bounds minus 20 units each way, without keeping its
-        ' aspect ratio.
-        e.Graphics.DrawImage(img, 0, 0, e.PageBounds.Width - 20, e.PageBounds.Height - 20)
+        ' aspect ratio. Under Mono the bounds of a landscape page come in portrait, and Mono would
+        ' have CUPS turn the page, already landscape, once more (from the second copy on).
+        Dim Pagina As Size = e.PageBounds.Size
+        If e.PageSettings.Landscape And Pagina.Height > Pagina.Width Then Pagina = New Size(Pagina.Height, Pagina.Width) : PrintDocument1.DefaultPageSettings.Landscape = False
+        e.Graphics.DrawImage(img, 0, 0, Pagina.Width - 20, Pagina.Height - 20)
         img.Dispose()
         fs.Dispose()
         PrintTimer.Start()
@@ -266,7 +269,7 @@ Partial Public Class Form4
             PrintDialog1.ShowNetwork = False
 
             If PrintWithSettings Then
-                If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                If PrintDialog1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
                     ' This makes the chosen printer the Windows default, so the queue that is
                     ' purged and polled is that printer. The command runs without waiting for it

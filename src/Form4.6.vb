@@ -81,7 +81,7 @@ Partial Public Class Form4
             Next
             If SDTeL > 0 Then SDTeL = SDTeL - 1
             If USBStick = True Then FolderBrowserDialog1.SelectedPath = DriveArrayUSB(0) Else If ExterneSchijf = True Then FolderBrowserDialog1.SelectedPath = DriveArraySD(0)
-            If FolderBrowserDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            If FolderBrowserDialog1.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
 
 
                 Dim FoundDrive = False

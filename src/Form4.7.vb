@@ -488,11 +488,19 @@ Partial Public Class Form4
                     End If
 
                     ' "naar een ontvanger" matches only Dutch message text, "failed recipients" is
-                    ' Mono's (which then sends to no one). The dialog appears only when there was
-                    ' more than one recipient.
+                    ' Mono's, which stops before sending to anyone: the mail then goes again to the
+                    ' addresses that were not refused, as they get it on Windows. The dialog appears
+                    ' only when there was more than one recipient.
                     If InStr(ex.Message, "5.1.1") > 0 Or InStr(ex.Message, "naar een ontvanger") > 0 Or InStr(ex.Message, "failed recipients") > 0 Then
                         SendOK = True
                         If MailMsg.To.Count > 1 Then
+                            If InStr(ex.Message, "failed recipients") > 0 Then
+                                For Each Geweigerd In CType(ex, SmtpFailedRecipientsException).InnerExceptions
+                                    MailMsg.To.Remove(MailMsg.To.First(Function(a) a.Address = Geweigerd.FailedRecipient))
+                                Next
+                                SmtpMail.Credentials = New Net.NetworkCredential(Afzender, WWoord)
+                                If MailMsg.To.Count > 0 Then SmtpMail.Send(MailMsg)
+                            End If
                             Dialog13.Bigger = True
                             Dialog13.Label1.Text = "Uitslag is verstuurd naar de afzender"
                             Dialog13.Label2.Text = "1 of meer van de overige email-adressen zijn ongeldig"

@@ -9,6 +9,8 @@ Partial Public Class Form4
         TopMost = False
         If Button4.BackColor = Color.Yellow Or ButtonBlock = True Then Exit Sub
         Close()
+        ' Windows activates the sheet, next in line, when this form closes; Mono the start page.
+        Form3.Activate()
         Form3.TopMost = True
         Application.DoEvents()
         Form3.TopMost = False

@@ -144,7 +144,8 @@ Public Class SendTests
 
     ' The stops before sending, each with its message, the button ready again: no settings, no
     ' port (Dialog7), a mail server not reached and no sender (Dialog5, declined), and a recipient
-    ' that the server refuses (Dialog13). Without a match ID only the mail question (Dialog1) is asked.
+    ' that the server refuses (Dialog13), while the others get the mail. Without a match ID only the
+    ' mail question (Dialog1) is asked.
     <Fact>
     Public Sub SendingStopsWithTheMessageOfWhatIsWrong()
         If File.Exists(Settings) Then File.Delete(Settings)
@@ -165,13 +166,15 @@ Public Class SendTests
             ({"localhost", "", "", "kapitein@dewittebal.example"}, "Dialog7:  Poort in Email configuratie niet ingesteld", "Dialog7", True),
             ({"localhost", CStr(Unused), "", "kapitein@dewittebal.example"}, "Dialog5: SMTP-Server op poort " & Unused & " niet gevonden of geen internetverbinding", "Dialog5", True),
             ({"localhost", Port, "", ""}, "Dialog5: Fout in E-mail van afzender, mail is niet verstuurd!", "Dialog5", False),
-            ({"localhost", Port, "", "kapitein@dewittebal.example", "", "secretaris@dewittebal.example", "", "bestuur@keuzuid.invalid"}, "Dialog13: Uitslag is verstuurd naar de afzender", "Dialog13", False)}
+            ({"localhost", Port, "", "kapitein@dewittebal.example", "", "secretaris@dewittebal.example", "", "bestuur@keuzuid.invalid", "leden@keuzuid.example"}, "Dialog13: Uitslag is verstuurd naar de afzender", "Dialog13", False)}
+        Dim Before = Mails()
         For Each c In Cases
             EnterSettings(Sheet.EmailConfigButton, c.Item1)
             Assert.Equal(c.Item2, Send(Sheet, No("Dialog1"), No(c.Item3)))
             ' (Without a sender and after a failed send the button keeps "Bezig met versturen".)
             If c.Item4 Then Run(Sub() Assert.Equal("Uitslag versturen", Sheet.Button5.Text))
         Next
+        Assert.Contains("X-RcptTo: secretaris@dewittebal.example, leden@keuzuid.example" & vbLf, Assert.Single(Mails(Before)))
         Answer("Dialog3", DialogResult.OK)
         Run(Sub() Sheet.Button2.PerformClick())
     End Sub

@@ -94,7 +94,7 @@ Public Class SheetTests
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Label, {EventArgs.Empty})
     End Sub
 
-    ' Prints with Button4 and returns the page count of each PDF that the CUPS-PDF queue made.
+    ' Prints with Button4 and returns, for each PDF that the CUPS-PDF queue made, what its pages show.
     Private Function Print() As List(Of String)
         Dim Folder = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "/PDF"
         Directory.CreateDirectory(Folder)
@@ -107,18 +107,21 @@ Public Class SheetTests
             If Made.Length = 2 Then Exit For
         Next
         Wait(1500)
-        Return Made.Select(Function(f) Tool("pdfinfo", f).Split(ControlChars.Lf).First(Function(l) l.StartsWith("Pages:")).Split(" "c).Last).ToList
+        Return Made.Select(AddressOf Drawn).OrderBy(Function(s) s).ToList
     End Function
 
-    Private Shared Function Tool(Name As String, Arguments As String) As String
-        Using P = Process.Start(New ProcessStartInfo(Name, Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Return P.StandardOutput.ReadToEnd
+    ' The size in points of what each page of a PDF shows (ghostscript's bbox device), e.g. "827x581 827x581".
+    Private Shared Function Drawn(Pdf As String) As String
+        Using P = Process.Start(New ProcessStartInfo("gs", "-q -dBATCH -dNOPAUSE -sDEVICE=bbox """ & Pdf & """") With {.UseShellExecute = False, .RedirectStandardError = True})
+            Dim Boxes = P.StandardError.ReadToEnd.Split(ControlChars.Lf).Where(Function(l) l.StartsWith("%%HiResBoundingBox:")).Select(Function(l) l.Split(" "c).Skip(1).Select(Function(v) Val(v)).ToArray)
+            Return String.Join(" ", Boxes.Select(Function(b) CInt(b(2) - b(0)) & "x" & CInt(b(3) - b(1))))
         End Using
     End Function
 
     ' Printing on the default printer (the CUPS-PDF queue): the summary and the sheet, in colour
     ' once, then in black and white twice, as the two toggles say; the choice is kept for the next
-    ' summary, opened again from the sheet with "Terug naar uitslagen".
+    ' summary, opened again from the sheet with "Terug naar uitslagen". Each copy fills its page
+    ' less 20 hundredths of an inch each way: the summary landscape, the sheet portrait (points).
     <Fact>
     Public Sub PrintsAsTheTogglesSayAndKeepsTheChoice()
         File.Delete(UserMap & "Settings/PrinterSettings.dat")
@@ -131,7 +134,7 @@ Public Class SheetTests
                 Assert.Equal({"Afdrukken in kleur", "Enkelvoud"}, {Summary.PrintColor.Text, Summary.PrintDubbel.Text})
             End Sub)
         Assert.Equal({"Kleur", "Enkelvoud"}, File.ReadAllLines(UserMap & "Settings/PrinterSettings.dat"))
-        Assert.Equal({"1", "1"}, Print())
+        Assert.Equal({"581x827", "827x581"}, Print())
         Run(Sub()
                 Dim Summary = GalroFen.My.MyProject.Forms.Form4
                 Assert.True(GalroFen.My.MyProject.Forms.Form2.UitslagAfgedrukt)
@@ -146,7 +149,7 @@ Public Class SheetTests
             End Sub)
         Wait(1500)
         Run(Sub() Assert.Equal({"Afdrukken in zwart-wit", "Dubbel"}, {GalroFen.My.MyProject.Forms.Form4.PrintColor.Text, GalroFen.My.MyProject.Forms.Form4.PrintDubbel.Text}))
-        Assert.Equal({"2", "2"}, Print())
+        Assert.Equal({"581x827 581x827", "827x581 827x581"}, Print())
     End Sub
 
     ' A game of exactly 51 innings: the sheet takes its second panel (Deel 2) for the 51st inning.
