@@ -304,7 +304,8 @@ Public Class Aftelklok
         End If
         Cronomode = False
         KlokMode = False
-        MyBase.Dispose()
+        ' No Dispose here: the close ends ShowDialog and the caller disposes the form; disposed
+        ' while closing, the form left the start page in ShowDialog under Mono.
         SendKeys.Send("{TAB}")
         Application.DoEvents()
         Form2.Setfocus()

@@ -715,6 +715,8 @@ Partial Public Class Form2
                                 Thread.Sleep(3000)
                                 Me.Hide()
                                 Application.Restart()
+                                ' The program ends: under Mono a DoEvents below would take its quit message.
+                                Exit Sub
                             End If
                         End If
                         ' Cancel drops the stick for this session and makes Scorebord.ScBackup

@@ -37,7 +37,9 @@ Partial Public Class Form2
             ' set until a branch clears it.
             BeginControlekeyPressed = True
         End If
-        Application.DoEvents()
+        ' Not for Ctrl itself: the key of a quick Ctrl chord waits right behind it and would run
+        ' (Ctrl+E closing the form) inside this handling.
+        If e.KeyCode <> Keys.ControlKey Then Application.DoEvents()
         If LLokaal.Focused = True And BeginControlekeyPressed = True And e.KeyCode = Keys.M Then
             'Control -m =maximum tijd instellen.
             MaximumTijd.ShowDialog()

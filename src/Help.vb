@@ -14,6 +14,8 @@ Public Class Help
         ' Redraw is locked during layout. The designer sets Opacity to 0, and the form only
         ' becomes visible at the end of Load.
         LockWindowUpdate(Me.Handle)
+        ' The maximized size, which Windows gives the form before Load and Mono only after it.
+        Size = Screen.PrimaryScreen.Bounds.Size
 
         With Sluiten
             .Font = New Font(Sluiten.Font.Name, Sluiten.Font.Size * Scorebord.Verhv)

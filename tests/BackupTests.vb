@@ -76,7 +76,7 @@ Public Class BackupTests
 
     ' A click on "Geen backup apparaat" (as Ctrl+B) on the start page finds a device with another computer's match and asks with Dialog24:
     ' "Niet gebruiken" (Cancel) drops the device, "Enkel als backup" (Ignore) keeps it unchanged
-    ' and asks before the first overwrite. ("Terugzetten" restarts the program: by hand only.)
+    ' and asks before the first overwrite. ("Terugzetten" restarts the program: see below.)
     <Fact>
     Public Sub ABackupOfAnotherComputerIsAskedAbout()
         Dim Page = Start(Nothing)
@@ -98,6 +98,46 @@ Public Class BackupTests
         Next
         Assert.Equal(Match, File.ReadAllText(Device & "/SeldaVik/Wedstrijddata/Wed1.dat"))
     End Sub
+
+    ' "Terugzetten" (PageUp, Enter) in Dialog24 after Ctrl+B restarts the program, started here on
+    ' its own as the start command starts it: the program that restarted ends, the new one runs.
+    <Fact>
+    Public Sub AfterTerugzettenOnlyTheNewProgramRuns()
+        CloseStartPage()
+        If Directory.Exists(Local) Then Directory.Delete(Local, True)
+        Dim Exe = Windows.Forms.Application.StartupPath & "/GalroFen.exe"
+        Dim Info As New ProcessStartInfo("mono", """" & Exe & """") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        Info.EnvironmentVariables("GALROFEN_BACKUP") = Device
+        Try
+            Using Old = Process.Start(Info)
+                Old.BeginOutputReadLine() : Old.BeginErrorReadLine()
+                Threading.Thread.Sleep(12000)
+                OtherComputersMatch(Device & "/SeldaVik/Wedstrijddata")
+                PressKeys("ctrl+b")
+                Threading.Thread.Sleep(3000)
+                PressKeys("Prior", "Return")
+                Assert.True(Old.WaitForExit(30000), "the program that restarted still runs")
+            End Using
+            Assert.Single(Programs(Exe))
+        Finally
+            For Each Id In Programs(Exe)
+                Process.GetProcessById(Id).Kill()
+            Next
+        End Try
+    End Sub
+
+    ' The processes that run the program Exe (by their command line).
+    Private Function Programs(Exe As String) As Integer()
+        Dim Found As New List(Of Integer)
+        For Each Folder In Directory.GetDirectories("/proc")
+            Dim Id As Integer
+            Try
+                If Integer.TryParse(Path.GetFileName(Folder), Id) AndAlso File.ReadAllText(Folder & "/cmdline").Contains(Exe) Then Found.Add(Id)
+            Catch ex As IOException
+            End Try
+        Next
+        Return Found.ToArray
+    End Function
 
     ' A device with less than 100 MB free is kept only when its SeldaVik folder exists and 10 MB
     ' stay free beyond that folder's size: dropped (Dialog15) without the folder or with a big one,

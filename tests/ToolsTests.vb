@@ -59,12 +59,18 @@ Public Class ToolsTests
         Run(Sub() Assert.Equal(Before - 4, Page.GetVol()))
     End Sub
 
-    ' "volume" is twice in the help text: Enter in the search box selects the first, Enter again
-    ' the second, a third says there is nothing further; a word that is not there says so at once.
+    ' The search box and Zoeken show between Sluiten and the screen's right edge. "volume" is
+    ' twice in the help text: Enter in the search box selects the first, Enter again the second,
+    ' a third says there is nothing further; a word that is not there says so at once.
     <Fact>
     Public Sub HelpSearchGoesFromHitToHit()
         KeyDown(OnLLokaal(), Windows.Forms.Keys.F1, True)
         Dim Help = CType(OpenForm("Help"), GalroFen.Help)
+        Run(Sub()
+                For Each Shown As Control In {Help.TextBox2, Help.Zoeken}
+                    Assert.InRange(Shown.Left, Help.Sluiten.Right, Screen.PrimaryScreen.Bounds.Width - Shown.Width)
+                Next
+            End Sub)
         Dim Text = ""
         Run(Sub()
                 Text = Help.TextBox1.Text.ToUpper

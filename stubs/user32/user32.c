@@ -1,14 +1,15 @@
 /* Stand-in for Windows' user32.dll and kernel32.dll, for the functions GalroFen declares.
    Mono maps "user32" and "kernel32" to this library through the dllmap entries of App.config.
    There is no Windows desktop here, so each call keeps the state that Windows would keep
-   (cursor display counter, NumLock toggle, cursor position, execution state) and answers from it;
-   what only a Windows window could do (scrolling, locking redraw) is accepted and ignored.
+   (cursor display counter, NumLock toggle, execution state) and answers from it; SetCursorPos
+   moves the pointer of the X display ($DISPLAY, with Xlib); what only a Windows window could do
+   (scrolling, locking redraw) is accepted and ignored.
    The volume commands of WM_APPCOMMAND go to the audio device stand-in (stubs/NAudio). */
 #include <stdint.h>
+#include <X11/Xlib.h>
 
 static int cursor_count = 0;          /* the cursor shows while this is 0 or more */
 static int numlock_on = 1;
-static int cursor_x = 0, cursor_y = 0;
 static uint32_t execution_state = 0x80000000u; /* ES_CONTINUOUS */
 
 int ShowCursor(int show) { return show ? ++cursor_count : --cursor_count; }
@@ -25,10 +26,15 @@ void keybd_event(uint8_t vk, uint8_t scan, int64_t flags, int64_t extra)
     if (vk == 0x90 && !(flags & 2)) numlock_on = !numlock_on;
 }
 
-int SetCursorPos(int x, int y) { cursor_x = x; cursor_y = y; return 1; }
-
-typedef struct { int32_t x, y; } POINT;
-int64_t GetCursorPos(POINT *p) { p->x = cursor_x; p->y = cursor_y; return 1; }
+/* The pointer goes to x, y of the screen, as Windows moves it on its desktop. */
+int SetCursorPos(int x, int y)
+{
+    static Display *display = 0;
+    if (!display) display = XOpenDisplay(0);
+    XWarpPointer(display, None, DefaultRootWindow(display), 0, 0, 0, 0, x, y);
+    XFlush(display);
+    return 1;
+}
 
 void mouse_event(int64_t flags, int64_t dx, int64_t dy, int64_t buttons, int64_t extra)
 {
