@@ -1335,20 +1335,7 @@ Partial Public Class Form4
             Button2.Left = Button4.Left
 
             ' Button colours and captions show the print settings read from PrinterSettings.dat.
-            If PrintEnkel = False Then
-                PrintDubbel.BackColor = EmailConfigButton.BackColor
-                PrintDubbel.Text = "Dubbel"
-            Else
-                PrintDubbel.BackColor = Color.LightGray
-                PrintDubbel.Text = "Enkelvoud"
-            End If
-            If PrintUseColor = False Then
-                PrintColor.BackColor = Color.LightGray
-                PrintColor.Text = "Afdrukken in zwart-wit"
-            Else
-                PrintColor.BackColor = EmailConfigButton.BackColor
-                PrintColor.Text = "Afdrukken in kleur"
-            End If
+            PrintKeuzesTonen()
 
 
             System.Windows.Forms.Application.DoEvents()

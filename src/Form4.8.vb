@@ -16,31 +16,34 @@ Partial Public Class Form4
         Form3.TopMost = False
     End Sub
 
-    ' The print choices are shown as Form4_Load shows them and kept for the next start.
+    ' The print choices are shown by PrintKeuzesTonen, as Form4_Load shows them, and kept for the next start.
     Private Sub PrintColor_Click(sender As Object, e As EventArgs) Handles PrintColor.Click
-        If PrintUseColor = True Then
-            PrintUseColor = False
-            PrintColor.BackColor = Color.LightGray
-            PrintColor.Text = "Afdrukken in zwart-wit"
-        Else
-            PrintUseColor = True
-            PrintColor.BackColor = EmailConfigButton.BackColor
-            PrintColor.Text = "Afdrukken in kleur"
-        End If
+        PrintUseColor = Not PrintUseColor
+        PrintKeuzesTonen()
         PrinterSettingsOpslaan()
     End Sub
 
     Private Sub PrintDubbel_Click(sender As Object, e As EventArgs) Handles PrintDubbel.Click
-        If PrintEnkel = True Then
-            PrintEnkel = False
+        PrintEnkel = Not PrintEnkel
+        PrintKeuzesTonen()
+        PrinterSettingsOpslaan()
+    End Sub
+
+    Private Sub PrintKeuzesTonen()
+        If PrintEnkel = False Then
             PrintDubbel.BackColor = EmailConfigButton.BackColor
             PrintDubbel.Text = "Dubbel"
         Else
-            PrintEnkel = True
             PrintDubbel.BackColor = Color.LightGray
             PrintDubbel.Text = "Enkelvoud"
         End If
-        PrinterSettingsOpslaan()
+        If PrintUseColor = False Then
+            PrintColor.BackColor = Color.LightGray
+            PrintColor.Text = "Afdrukken in zwart-wit"
+        Else
+            PrintColor.BackColor = EmailConfigButton.BackColor
+            PrintColor.Text = "Afdrukken in kleur"
+        End If
     End Sub
 
     ' Line 1 "Kleur" or "Zwart-wit", line 2 "Enkelvoud" or "Dubbel", as Form4_Load reads them.
