@@ -2,9 +2,12 @@ Imports System.IO
 Imports Xunit
 
 Public Class StartTests
-    ' The start page as the program opens it: Form2 through My.Forms, with its Load.
+    ' The start page as the program opens it: Form2 through My.Forms, with its Load, on a first start
+    ' (no data folder yet).
     <Fact>
     Public Sub StartPageLoadsItsDataFolderAndGames()
+        CloseStartPage()
+        If Directory.Exists(Environ("SystemDrive") & "/SeldaVik/Wedstrijddata") Then Directory.Delete(Environ("SystemDrive") & "/SeldaVik/Wedstrijddata", True)
         Dim Page = StartPage()
         Run(Sub()
                 Assert.True(Directory.Exists(Environ("SystemDrive") & "/SeldaVik/Wedstrijddata"))
