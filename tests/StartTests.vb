@@ -6,11 +6,12 @@ Public Class StartTests
     ' (no data folder yet).
     <Fact>
     Public Sub StartPageLoadsItsDataFolderAndGames()
+        Dim Data = Environ("SystemDrive") & "/SeldaVik/Wedstrijddata"
         CloseStartPage()
-        If Directory.Exists(Environ("SystemDrive") & "/SeldaVik/Wedstrijddata") Then Directory.Delete(Environ("SystemDrive") & "/SeldaVik/Wedstrijddata", True)
+        If Directory.Exists(Data) Then Directory.Delete(Data, True)
         Dim Page = StartPage()
         Run(Sub()
-                Assert.True(Directory.Exists(Environ("SystemDrive") & "/SeldaVik/Wedstrijddata"))
+                Assert.True(Directory.Exists(Data))
                 Assert.Equal(Environ("SystemDrive") & "\SeldaVik\Wedstrijddata\", Page.iniDir)
                 Assert.Contains(Now.ToString("dd-MM-yyyy"), Page.Datum.Text)
                 Assert.True(Page.W1.Enabled And Page.W2.Enabled And Page.W3.Enabled And Page.W4.Enabled)
