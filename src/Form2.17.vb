@@ -191,12 +191,10 @@ Partial Public Class Form2
             End If
             EmailKapDelete = False
             TopMost = False
-            Form3.Show() ' Laden 3de venster
-            Application.DoEvents()
-            ' Stopped after the sheet shows: under Mono the sheet, shown under the pointer, gives
-            ' this page a MouseEnter, and the timer would then take the focus from the sheet.
             Timer1.Stop()
             t1tick = 0
+            Form3.Show() ' Laden 3de venster
+            Application.DoEvents()
             Wedstrijdblad.Enabled = True
             NoWedClick = False
         End If

@@ -475,15 +475,17 @@ Partial Public Class Form2
     ''' tick: about 12 s at 1000 ms, 24 s after MidTime and 72 s after LongTime. It then
     ''' refocuses LLokaal, moves the cursor below LThuisploeg and stops. The increment runs
     ''' after the reset, so t1tick is left at 1; MidTime, LongTime and Me_MouseEnter set it to 0
-    ''' before starting.
+    ''' before starting. The focus and the cursor are taken only while this page is the form in
+    ''' front: under Mono a form shown over it (the board, the sheet) gives it a MouseEnter that
+    ''' starts this timer, and that form would lose its keys.
     ''' </summary>
     Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
         If t1tick > 10 Then
-            If Me.Visible Then LLokaal.Focus()
+            If ActiveForm Is Me Then LLokaal.Focus()
             ' X is the horizontal centre of LThuisploeg and Y lies twice its height below its
             ' bottom edge. For example, X=100, Width=200, Bottom=80 and Height=30 give (200,
             ' 140).
-            SetCursorPos(CInt(LThuisploeg.Location.X + LThuisploeg.Width / 2), LThuisploeg.Bounds.Bottom + LThuisploeg.Height * 2)
+            If ActiveForm Is Me Then SetCursorPos(CInt(LThuisploeg.Location.X + LThuisploeg.Width / 2), LThuisploeg.Bounds.Bottom + LThuisploeg.Height * 2)
             FieldHasNochars = False
             Timer1.Stop()
             t1tick = 0

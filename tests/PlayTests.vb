@@ -129,6 +129,20 @@ Public Class PlayTests
         Assert.Equal({"3", "99"}, Texts(S, "BPA", "BRT"))
     End Sub
 
+    ' A board left open for longer than the start page's 12 s focus timer still takes a run and
+    ' Enter: the pointer that the board parks gives the start page (under it) a MouseEnter, which
+    ' starts that timer with every field filled.
+    <Fact>
+    Public Sub ABoardLeftOpenPastTheStartPagesTimerStillTakesKeys()
+        Dim Page = Start("10", "8")
+        MovePointer(Page.W1)
+        Dim S = Board(Page)
+        Wait(13000)
+        Play(2)
+        Assert.Equal({"2"}, Lines())
+        Assert.Equal({"2", "1"}, Texts(S, "BPA", "BRT"))
+    End Sub
+
     ' The finger-snap screen (3) closes by itself and gives the keys back to the board.
     <Fact>
     Public Sub AfterTheSoundScreenTheBoardTakesKeysAgain()

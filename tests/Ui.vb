@@ -126,6 +126,13 @@ Friend Module Ui
         Next
     End Sub
 
+    ' Moves the display's pointer onto the middle of Target, as a hand on the mouse does.
+    Sub MovePointer(Target As Control)
+        Dim Middle As Point
+        Run(Sub() Middle = Target.PointToScreen(New Point(Target.Width \ 2, Target.Height \ 2)))
+        Xdotool("mousemove " & Middle.X & " " & Middle.Y)
+    End Sub
+
     Private Sub Xdotool(Arguments As String)
         Using Tool = Process.Start(New ProcessStartInfo("xdotool", Arguments) With {.UseShellExecute = False})
             Tool.WaitForExit()
