@@ -481,11 +481,13 @@ Partial Public Class Form2
     ''' </summary>
     Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
         If t1tick > 10 Then
-            If ActiveForm Is Me Then LLokaal.Focus()
-            ' X is the horizontal centre of LThuisploeg and Y lies twice its height below its
-            ' bottom edge. For example, X=100, Width=200, Bottom=80 and Height=30 give (200,
-            ' 140).
-            If ActiveForm Is Me Then SetCursorPos(CInt(LThuisploeg.Location.X + LThuisploeg.Width / 2), LThuisploeg.Bounds.Bottom + LThuisploeg.Height * 2)
+            If ActiveForm Is Me Then
+                LLokaal.Focus()
+                ' X is the horizontal centre of LThuisploeg and Y lies twice its height below its
+                ' bottom edge. For example, X=100, Width=200, Bottom=80 and Height=30 give (200,
+                ' 140).
+                SetCursorPos(CInt(LThuisploeg.Location.X + LThuisploeg.Width / 2), LThuisploeg.Bounds.Bottom + LThuisploeg.Height * 2)
+            End If
             FieldHasNochars = False
             Timer1.Stop()
             t1tick = 0
