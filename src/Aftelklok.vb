@@ -137,9 +137,13 @@ Public Class Aftelklok
             End If
         Else
 
-            ' After the first reading of Date.Now, the time of day advances only by counting
-            ' ticks.
+            ' Each tick reads Date.Now one second back and advances that by one second, so the
+            ' time of day follows the system clock.
             If KlokMode Then
+                Dim vorigeSeconde As TimeSpan = Date.Now.AddSeconds(-1).TimeOfDay
+                sec = CType(vorigeSeconde.Seconds, Byte)
+                min = CType(vorigeSeconde.Minutes, Byte)
+                Uur = CType(vorigeSeconde.Hours, Byte)
                 ' At 23:59:59 the next tick wraps to midnight.
                 If Uur = 23 And min = 59 And sec = 59 Then
                     Uur = 0
