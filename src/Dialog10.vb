@@ -3,7 +3,7 @@ Public Class Dialog10
     Private Const VK_NUMLOCK = &H90
     Private Const KEYEVENTF_EXTENDEDKEY = &H1
     Private Declare Function SetCursorPos Lib "user32" (ByVal X As Integer, ByVal Y As Integer) As Integer
-    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Long, ByVal dwExtraInfo As Long)
+    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As IntPtr)
     Public Declare Function GetKeyState Lib "user32" (ByVal ByValnVirtKey As Integer) As Short
     Public Declare Function LockWindowUpdate Lib "user32" (ByVal hWnd As IntPtr) As Boolean
    
@@ -20,7 +20,7 @@ Public Class Dialog10
         ' shrinks the grid fonts to 60% instead of 70%, leaving room for three-digit totals.
         ' PuntenSA and PuntenSB need at least 101 entries.
         Dim dik As Boolean = False
-        Dim Punten As Byte = 0
+        Dim Punten As Integer = 0
         For I = 0 To 100
             Punten += Scorebord.PuntenSA(I)
             If Punten > 99 Then
@@ -271,7 +271,7 @@ Public Class Dialog10
                 BL1X = BasisLaY
             End If
             BL1X = BL1X + HO1
-            If I <= Val(Scorebord.BRT.Text) + 1 And CBool(Scorebord.SPBenter(I)) Then
+            If I <= Val(Scorebord.BRT.Text) And CBool(Scorebord.SPBenter(I)) Then
                 Punten += Scorebord.PuntenSB(I)
                 Label1.Text = Punten
             Else
@@ -309,8 +309,8 @@ Public Class Dialog10
         ' (&HFF80) means off while held down. In either case a press and release are sent to turn
         ' it back on.
         If GetKeyState(VK_NUMLOCK) = 0 Or GetKeyState(VK_NUMLOCK) = -128 Then
-            keybd_event(VK_NUMLOCK, 0, 0, 0)
-            keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, 0)
+            keybd_event(VK_NUMLOCK, 0, 0, IntPtr.Zero)
+            keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, IntPtr.Zero)
             Application.DoEvents()
         End If
         ' The cursor stays visible if BeginKnop is showing. Otherwise ShowCursor(0) is repeated
