@@ -28,6 +28,5 @@ Public Class Dialog14
         If Ticks = 2 Then
             Me.Close()
         End If
-        Me.Close()
     End Sub
 End Class
