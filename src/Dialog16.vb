@@ -85,9 +85,9 @@ Public Class Dialog16
             Me.Close()
         End If
 
-        ' Once the text reads more than 10, or exactly 10 with any key but NumPad0, only Delete,
+        ' Once the text reads more than 10, or exactly 10 with any key but NumPad0 or D0, only Delete,
         ' Back and the arrow keys still get through.
-        If e.KeyCode <> Keys.Delete And e.KeyCode <> Keys.Left And e.KeyCode <> Keys.Right And e.KeyCode <> Keys.Back And (Val(TextBox1.Text) > 10 Or (Val(TextBox1.Text) = 10 And e.KeyCode <> Keys.NumPad0)) Then
+        If e.KeyCode <> Keys.Delete And e.KeyCode <> Keys.Left And e.KeyCode <> Keys.Right And e.KeyCode <> Keys.Back And (Val(TextBox1.Text) > 10 Or (Val(TextBox1.Text) = 10 And e.KeyCode <> Keys.NumPad0 And e.KeyCode <> Keys.D0)) Then
             e.SuppressKeyPress = True
         Else
             ' Top-row digit codes 48 to 57 pass only when exactly one of Shift and CapsLock is on;
