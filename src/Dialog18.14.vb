@@ -704,6 +704,7 @@ chloe:
                     Thuisploeg.ForeColor = Color.White
                     SetCursorPos(Left + (Ts1.Left - (PlT1.Width / 2)) + 8, Top + (Thuisploeg.Top + (Thuisploeg.Height / 2)) + Scorebord.TitlebarHeight - 8)
                     ZALDEREN.Select()
+                    LeftList = True
                     Return True
                 Else
                     Bezoekers.BackColor = SelectColor
@@ -712,6 +713,7 @@ chloe:
                     Thuisploeg.ForeColor = Color.Black
                     SetCursorPos(Left + (Tb1.Left - (PlT1.Width / 2)) + 8, Top + (Thuisploeg.Top + (Thuisploeg.Height / 2)) + Scorebord.TitlebarHeight - 8)
                     ZALDEREN.Select()
+                    LeftList = False
                     Return True
                 End If
             End If
