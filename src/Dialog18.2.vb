@@ -518,7 +518,7 @@ Partial Public Class Dialog18
         End Select
 
 
-        Select Case PlT2.Text
+        Select Case Val(PlT2.Text)
             Case 1
                 Form2.SPT1.Text = Ts2.Text
                 Form2.TSPST1.Text = PuT2.Text
@@ -533,7 +533,7 @@ Partial Public Class Dialog18
                 Form2.TSPST4.Text = PuT2.Text
         End Select
 
-        Select Case PlT3.Text
+        Select Case Val(PlT3.Text)
             Case 1
                 Form2.SPT1.Text = Ts3.Text
                 Form2.TSPST1.Text = PuT3.Text
@@ -548,7 +548,7 @@ Partial Public Class Dialog18
                 Form2.TSPST4.Text = PuT3.Text
         End Select
 
-        Select Case PlT4.Text
+        Select Case Val(PlT4.Text)
             Case 1
                 Form2.SPT1.Text = Ts4.Text
                 Form2.TSPST1.Text = PuT4.Text
@@ -564,7 +564,7 @@ Partial Public Class Dialog18
         End Select
 
 
-        Select Case PlT5.Text
+        Select Case Val(PlT5.Text)
             Case 1
                 Form2.SPT1.Text = Ts5.Text
                 Form2.TSPST1.Text = PuT5.Text
@@ -579,7 +579,7 @@ Partial Public Class Dialog18
                 Form2.TSPST4.Text = PuT5.Text
         End Select
 
-        Select Case PlT6.Text
+        Select Case Val(PlT6.Text)
             Case 1
                 Form2.SPT1.Text = Ts6.Text
                 Form2.TSPST1.Text = PuT6.Text
@@ -594,7 +594,7 @@ Partial Public Class Dialog18
                 Form2.TSPST4.Text = PuT6.Text
         End Select
 
-        Select Case PlT7.Text
+        Select Case Val(PlT7.Text)
             Case 1
                 Form2.SPT1.Text = Ts7.Text
                 Form2.TSPST1.Text = PuT7.Text
@@ -628,7 +628,7 @@ Partial Public Class Dialog18
                 Form2.TSPSB4.Text = PuB1.Text
         End Select
 
-        Select Case PlB2.Text
+        Select Case Val(PlB2.Text)
             Case 1
                 Form2.SPB1.Text = Tb2.Text
                 Form2.TSPSB1.Text = PuB2.Text
@@ -643,7 +643,7 @@ Partial Public Class Dialog18
                 Form2.TSPSB4.Text = PuB2.Text
         End Select
 
-        Select Case PlB3.Text
+        Select Case Val(PlB3.Text)
             Case 1
                 Form2.SPB1.Text = Tb3.Text
                 Form2.TSPSB1.Text = PuB3.Text
@@ -658,7 +658,7 @@ Partial Public Class Dialog18
                 Form2.TSPSB4.Text = PuB3.Text
         End Select
 
-        Select Case PlB4.Text
+        Select Case Val(PlB4.Text)
             Case 1
                 Form2.SPB1.Text = Tb4.Text
                 Form2.TSPSB1.Text = PuB4.Text
@@ -673,7 +673,7 @@ Partial Public Class Dialog18
                 Form2.TSPSB4.Text = PuB4.Text
         End Select
 
-        Select Case PlB5.Text
+        Select Case Val(PlB5.Text)
             Case 1
                 Form2.SPB1.Text = Tb5.Text
                 Form2.TSPSB1.Text = PuB5.Text
@@ -688,7 +688,7 @@ Partial Public Class Dialog18
                 Form2.TSPSB4.Text = PuB5.Text
         End Select
 
-        Select Case PlB6.Text
+        Select Case Val(PlB6.Text)
             Case 1
                 Form2.SPB1.Text = Tb6.Text
                 Form2.TSPSB1.Text = PuB6.Text
@@ -704,7 +704,7 @@ Partial Public Class Dialog18
         End Select
 
 
-        Select Case PlB7.Text
+        Select Case Val(PlB7.Text)
             Case 1
                 Form2.SPB1.Text = Tb7.Text
                 Form2.TSPSB1.Text = PuB7.Text
