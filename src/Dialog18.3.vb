@@ -56,16 +56,18 @@ Partial Public Class Dialog18
                                  ftppassword)
             request.UsePassive = True
 
-            Dim response As FtpWebResponse = request.GetResponse()
+            Using response As FtpWebResponse = request.GetResponse()
 
 
-            Dim responseStream As Stream = response.GetResponseStream()
-            Dim reader As New StreamReader(responseStream)
-            TempDownload = reader.ReadToEnd()
-            responseStream.Dispose()
-            reader.Close()
+                Dim responseStream As Stream = response.GetResponseStream()
+                Using reader As New StreamReader(responseStream)
+                    TempDownload = reader.ReadToEnd()
+                    responseStream.Dispose()
+                    reader.Close()
+                End Using
 
-            response.Close()
+                response.Close()
+            End Using
 
             DataFromServerOkay = True
             DownloadOkay = True
