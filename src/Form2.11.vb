@@ -64,7 +64,7 @@ Partial Public Class Form2
         t1tick = 0
         TopMost = False
         My.Forms.Dialog3.ShowDialog()
-        If My.Forms.Dialog3.DialogResult <> DialogResult.OK Then
+        If My.Forms.Dialog3.DialogResult <> DialogResult.OK Or USBDrive = "" Then
             Backup.Text = "Geen backup apparaat"
             My.Forms.Scorebord.ScBackup.Text = "Geen backup apparaat"
             USBDrive = ""
