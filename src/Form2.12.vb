@@ -26,7 +26,7 @@ Partial Public Class Form2
                 End If
                 ' Val gives 0 for empty or non-numeric text, so blank or non-numeric count fields
                 ' fail the < 1 test.
-                If Week.Text = "" Or Lokaal.Text = "" Or Afdeling.Text = "" Or Thuisploeg.Text = "" Or Bezoekers.Text = "" Or SPB3.Text = "" Or SPT3.Text = "" Or Val(TSPSB3.Text) < 1 Or Val(TSPST3.Text) < 1 Then
+                If Week.Text = "" Or Lokaal.Text = "" Or Afdeling.Text = "" Or Thuisploeg.Text = "" Or Bezoekers.Text = "" Or SPB3.Text = "" Or SPT3.Text = "" Or Val(TSPSB3.Text) < 1 Or Val(TSPST3.Text) < 1 Or Math.Round(Val(TSPSB3.Text)) > Byte.MaxValue Or Math.Round(Val(TSPST3.Text)) > Byte.MaxValue Then
                     Dialog7.Label1.Text = "Er ontbreken wedstrijdgegevens"
                     Timer1.Stop()
                     t1tick = 0
@@ -84,7 +84,7 @@ Partial Public Class Form2
                     BRT100(RecoverWed) = False
                 End If
                 ' CByte rounds fractions to the nearest even number and throws OverflowException
-                ' above 255. The < 1 check above already rules out zero and negative counts.
+                ' above 255. The checks above already rule out zero, negative and too large counts.
                 TSPACheck(3) = CByte(Val(TSPST3.Text))
                 TSPBCheck(3) = CByte(Val(TSPSB3.Text))
                 ' Lime with OpgaanCheck(3) False goes straight to Opgaan1Click, without reading
@@ -232,7 +232,7 @@ Partial Public Class Form2
                     Dialog7.Dispose()
                     Exit Sub
                 End If
-                If Week.Text = "" Or Lokaal.Text = "" Or Afdeling.Text = "" Or Thuisploeg.Text = "" Or Bezoekers.Text = "" Or SPB4.Text = "" Or SPT4.Text = "" Or Val(TSPSB4.Text) < 1 Or Val(TSPST4.Text) < 1 Then
+                If Week.Text = "" Or Lokaal.Text = "" Or Afdeling.Text = "" Or Thuisploeg.Text = "" Or Bezoekers.Text = "" Or SPB4.Text = "" Or SPT4.Text = "" Or Val(TSPSB4.Text) < 1 Or Val(TSPST4.Text) < 1 Or Math.Round(Val(TSPSB4.Text)) > Byte.MaxValue Or Math.Round(Val(TSPST4.Text)) > Byte.MaxValue Then
                     Dialog7.Label1.Text = "Er ontbreken wedstrijdgegevens"
                     Timer1.Stop()
                     t1tick = 0
