@@ -400,7 +400,7 @@ Partial Public Class Form2
         Wedstrijdblad.Enabled = False
         ' The timer runs only when both names and both scores of the game are filled. Clearing any
         ' of them stops it and resets the tick count.
-        If SPT1.Text = "" Or SPB1.Text = "" Or TSPSB1.Text = "" Then
+        If SPT1.Text = "" Or SPB1.Text = "" Or TSPST1.Text = "" Or TSPSB1.Text = "" Then
             t1tick = 0
             Timer1.Stop()
         Else
@@ -426,7 +426,7 @@ Partial Public Class Form2
         MatchEnded(2) = False
         Wedstrijdblad.BackColor = Color.DarkGreen
         Wedstrijdblad.Enabled = False
-        If SPT2.Text = "" Or SPB2.Text = "" Or TSPSB2.Text = "" Then
+        If SPT2.Text = "" Or SPB2.Text = "" Or TSPST2.Text = "" Or TSPSB2.Text = "" Then
             t1tick = 0
             Timer1.Stop()
         Else
@@ -452,7 +452,7 @@ Partial Public Class Form2
         MatchEnded(3) = False
         Wedstrijdblad.BackColor = Color.DarkGreen
         Wedstrijdblad.Enabled = False
-        If SPT3.Text = "" Or SPB3.Text = "" Or TSPSB3.Text = "" Then
+        If SPT3.Text = "" Or SPB3.Text = "" Or TSPST3.Text = "" Or TSPSB3.Text = "" Then
             t1tick = 0
             Timer1.Stop()
         Else
@@ -478,7 +478,7 @@ Partial Public Class Form2
         MatchEnded(4) = False
         Wedstrijdblad.BackColor = Color.DarkGreen
         Wedstrijdblad.Enabled = False
-        If SPT4.Text = "" Or SPB4.Text = "" Or TSPSB4.Text = "" Then
+        If SPT4.Text = "" Or SPB4.Text = "" Or TSPST4.Text = "" Or TSPSB4.Text = "" Then
             t1tick = 0
             Timer1.Stop()
         Else
@@ -508,7 +508,7 @@ Partial Public Class Form2
         MatchEnded(1) = False
         Wedstrijdblad.BackColor = Color.DarkGreen
         Wedstrijdblad.Enabled = False
-        If SPB1.Text = "" Or SPT1.Text = "" Or TSPST1.Text = "" Then
+        If SPB1.Text = "" Or SPT1.Text = "" Or TSPST1.Text = "" Or TSPSB1.Text = "" Then
             t1tick = 0
             Timer1.Stop()
         Else
@@ -534,7 +534,7 @@ Partial Public Class Form2
         MatchEnded(2) = False
         Wedstrijdblad.BackColor = Color.DarkGreen
         Wedstrijdblad.Enabled = False
-        If SPB2.Text = "" Or SPT2.Text = "" Or TSPST2.Text = "" Then
+        If SPB2.Text = "" Or SPT2.Text = "" Or TSPST2.Text = "" Or TSPSB2.Text = "" Then
             t1tick = 0
             Timer1.Stop()
         Else
@@ -560,7 +560,7 @@ Partial Public Class Form2
         MatchEnded(3) = False
         Wedstrijdblad.BackColor = Color.DarkGreen
         Wedstrijdblad.Enabled = False
-        If SPB3.Text = "" Or SPT3.Text = "" Or TSPST3.Text = "" Then
+        If SPB3.Text = "" Or SPT3.Text = "" Or TSPST3.Text = "" Or TSPSB3.Text = "" Then
             t1tick = 0
             Timer1.Stop()
         Else
@@ -586,7 +586,7 @@ Partial Public Class Form2
         MatchEnded(4) = False
         Wedstrijdblad.BackColor = Color.DarkGreen
         Wedstrijdblad.Enabled = False
-        If SPB4.Text = "" Or SPT4.Text = "" Or TSPST4.Text = "" Then
+        If SPB4.Text = "" Or SPT4.Text = "" Or TSPST4.Text = "" Or TSPSB4.Text = "" Then
             t1tick = 0
             Timer1.Stop()
         Else
