@@ -709,6 +709,7 @@ Partial Public Class Form2
                                 AskBackup = False
                                 Backup.Text = "Geen backup apparaat"
                                 TopMost = False
+                                CheckUSBDrive = False
                                 Exit Sub
                             Else
                                 ProgramReset = True
@@ -734,6 +735,7 @@ Partial Public Class Form2
                             Scorebord.ScBackup.Visible = True
                             Application.DoEvents()
                             TopMost = False
+                            CheckUSBDrive = False
                             Exit Sub
                         End If
                         Dialog24.Dispose()
