@@ -48,9 +48,13 @@ Partial Public Class Form2
             For Each Drive In GetObject("Winmgmts:").ExecQuery("Select * from Win32_DiskDrive")
 
                 If InStr(Drive.MediaType.ToString, "External hard disk media") And Drive.Caption <> "" Then
-                    DriveHD = DriveHD + 1
-                    DrivesHD(DriveHD) = TempHDDrive(FreeHDDrive) + "\"
-                    USBDrive = TempHDDrive(FreeHDDrive) + "\"
+                    For Each DiskPartition In GetObject("Winmgmts:").ExecQuery("ASSOCIATORS OF {Win32_DiskDrive.DeviceID='" & Drive.DeviceID.ToString.Replace("\", "\\") & "'} WHERE AssocClass = Win32_DiskDriveToDiskPartition")
+                        For Each LogicalDisk In GetObject("Winmgmts:").ExecQuery("ASSOCIATORS OF {Win32_DiskPartition.DeviceID='" & DiskPartition.DeviceID.ToString & "'} WHERE AssocClass = Win32_LogicalDiskToPartition")
+                            DriveHD = DriveHD + 1
+                            DrivesHD(DriveHD) = LogicalDisk.Caption + "\"
+                            USBDrive = LogicalDisk.Caption + "\"
+                        Next
+                    Next
                 End If
             Next
             If USBDrive <> "" Then
@@ -70,6 +74,8 @@ Partial Public Class Form2
                         ' decides whether the drive stays.
                         If AvailableSpace < 100000000 Then
                             SpaceToLow = True
+                        Else
+                            SpaceToLow = False
                         End If
 
                     End If
@@ -320,6 +326,7 @@ Partial Public Class Form2
                     BackupLabel.Height *= 2
                     BackupLabel.Visible = True
                     BackupLabel.Text = "Wedstrijd van backup-apparaat" + vbCrLf + "is niet overgezet naar de computer"
+                    BackupLabel.Refresh()
                     Threading.Thread.Sleep(4000)
 
                     BackupLabel.Visible = False
@@ -464,6 +471,7 @@ Partial Public Class Form2
                         BackupLabel.Height *= 2
                         Application.DoEvents()
                         BackupLabel.Text = "Wedstrijd van backup-apparaat" + vbCrLf + "is overgezet naar de computer"
+                        BackupLabel.Refresh()
                         Threading.Thread.Sleep(4000)
                         BackupLabel.Visible = False
                         BackupLabel.Height /= 2

@@ -95,6 +95,12 @@ Namespace System.Management
             End Get
         End Property
 
+        Public ReadOnly Property DeviceID As Object
+            Get
+                Return Item("DeviceID")
+            End Get
+        End Property
+
         Public ReadOnly Property BatteryStatus As Object
             Get
                 Return Item("BatteryStatus")
@@ -115,7 +121,8 @@ Namespace System.Management
             Dim Words = Text.Replace("{", " ").Replace("}", " ").Split(New Char() {" "c, ","c}, StringSplitOptions.RemoveEmptyEntries)
             If Text.Trim.ToLowerInvariant.StartsWith("associators of") Then
                 Dim Id = Text.Substring(Text.IndexOf("'") + 1)
-                Id = Id.Substring(0, Id.IndexOf("'"))
+                ' In a WQL string a backslash may be written doubled: "\\\\.\\PHYSICALDRIVE1".
+                Id = Id.Substring(0, Id.IndexOf("'")).Replace("\\", "\")
                 Dim Result As New ManagementObjectCollection
                 For Each Disk In Disks()
                     If Text.Contains("Win32_DiskDriveToDiskPartition") AndAlso Disk.Drive("DeviceID") = Id Then Result.Add(Disk.Partition)
