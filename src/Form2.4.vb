@@ -379,7 +379,7 @@ Partial Public Class Form2
                     W = 0
                     GO2 = False
                     GO3 = False
-                    Dim reader As IO.StreamReader = New IO.StreamReader(FWedstr)
+                    Using reader As IO.StreamReader = New IO.StreamReader(FWedstr)
                     reader.ReadLine()
                     If opgaan(FileTel) = True Then
                         SP1 = Val(reader.ReadLine)
@@ -476,6 +476,7 @@ Partial Public Class Form2
 
                     End While
                     reader.Close()
+                    End Using
                     Application.DoEvents()
 
                     SB -= 1
