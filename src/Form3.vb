@@ -86,7 +86,7 @@ Partial Public Class Form3
     ''' A full key press needs a down event (flags 0) followed by an up event carrying this flag.
     ''' </summary>
     Private Const KEYEVENTF_KEYUP As Integer = &H2
-    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Long, ByVal dwExtraInfo As Long)
+    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As IntPtr)
     Friend Declare Function HideCaret Lib "user32" (ByVal hwnd As Int32) As Int32
     ''' <summary>
     ''' Only one window can be locked at a time; passing IntPtr.Zero unlocks it.
