@@ -25,7 +25,7 @@ Partial Public Class Form4
         seconds = seconds Mod CInt(3600)
         minutes = seconds \ CInt(60)
         seconden = seconds Mod CInt(60)
-        Return String.Format("{0}:{1}:{2}", hours, minutes, seconden)
+        Return String.Format("{0}:{1:00}:{2:00}", hours, minutes, seconden)
     End Function
 
     Public Shared Function RemoveAttribute(attributes As FileAttributes, attributesToRemove As FileAttributes) As FileAttributes
@@ -43,7 +43,7 @@ Partial Public Class Form4
             SCRequestSC.Credentials = New Net.NetworkCredential(UN, PW)
 
             SCRequestSC.UsePassive = True
-            Dim SCresponse As System.Net.FtpWebResponse = DirectCast(SCRequestSC.GetResponse, System.Net.FtpWebResponse)
+            Using SCresponse As System.Net.FtpWebResponse = DirectCast(SCRequestSC.GetResponse, System.Net.FtpWebResponse)
             Dim SCResponseStream As IO.Stream = SCresponse.GetResponseStream
             Dim SCReader As New IO.StreamReader(SCResponseStream)
 
@@ -52,6 +52,7 @@ Partial Public Class Form4
             SCReader.Close()
             SCresponse.Dispose()
             SCresponse.Close()
+            End Using
             System.Windows.Forms.Application.DoEvents()
 
             ServerBeschikbaar = True
@@ -103,9 +104,9 @@ Partial Public Class Form4
 
 
             ' Opens a file stream (System.IO.FileStream) to read the file to be uploaded 
-            Dim _FileStream As System.IO.FileStream = _FileInfo.OpenRead()
+            Using _FileStream As System.IO.FileStream = _FileInfo.OpenRead()
             ' Stream to which the file to be upload is written 
-            Dim _Stream As System.IO.Stream = _FtpWebRequest.GetRequestStream()
+            Using _Stream As System.IO.Stream = _FtpWebRequest.GetRequestStream()
 
             ' Read from the file stream 2kb at a time 
             Dim contentLen As Integer = _FileStream.Read(buff, 0, buffLength)
@@ -125,6 +126,8 @@ Partial Public Class Form4
             _Stream.Dispose()
             _FileStream.Close()
             _FileStream.Dispose()
+            End Using
+            End Using
             System.Windows.Forms.Application.DoEvents()
             UitslagOpSite = True
         Catch ex As Exception
