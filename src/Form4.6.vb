@@ -179,9 +179,10 @@ Partial Public Class Form4
                     Exit Sub
                 End Try
             End If
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
-        ' This also runs after a cancelled dialog or an error swallowed by the outer Catch, so the
+        ' This also runs after a cancelled dialog or an error reported by the outer Catch, so the
         ' button is always restored.
         Button3.Enabled = True
         Button3.BackColor = Color.Yellow
