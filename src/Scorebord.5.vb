@@ -104,7 +104,7 @@ Partial Public Class Scorebord
                 GemB.Left -= lgem
 
                 If (Val(BPA.Text) > 0 Or Val(BRT.Text) > 0) And Val(BRT.Text) + Val(BPA.Text) > 0 Then
-                    If Val(BPA.Text) = Val(TSPA.Text) Then
+                    If Val(BPA.Text) = Val(TSPA.Text) And Val(BRT.Text) + Val(BPA.Text) > 1 Then
                         ' Example: Speeltijd1 = 600, BRT = 10, BPA = 5 and not equal to TSPA gives
                         ' 600 / 15 = 40, shown as "40 Sec".
                         If Speeltijd1 > 0 Then PlaytimePerBeurtA = CInt(Speeltijd1 / (Val(BRT.Text) + Val(BPA.Text) - 1))
@@ -122,7 +122,7 @@ Partial Public Class Scorebord
                     GemLA.BackColor = Me.BackColor
                 End If
                 If (Val(BPB.Text) > 0 Or Val(BRT.Text) > 0) And Val(BRT.Text) + Val(BPB.Text) > 0 Then
-                    If Val(BPB.Text) = Val(TSPB.Text) Then
+                    If Val(BPB.Text) = Val(TSPB.Text) And Val(BRT.Text) + Val(BPB.Text) > 1 Then
                         If Speeltijd2 > 0 Then PlaytimePerBeurtB = CInt(Speeltijd2 / (Val(BRT.Text) + Val(BPB.Text) - 1))
                     Else
                         If Speeltijd2 > 0 Then PlaytimePerBeurtB = CInt(Speeltijd2 / (Val(BRT.Text) + Val(BPB.Text)))
@@ -195,7 +195,7 @@ Partial Public Class Scorebord
             Dialog17.ShowDialog()
             Dialog17.Dispose()
             LostTopMostCheck = False
-            If Not BeginKnop.Visible And Form2.MouseStatus < -1 Then
+            If Not BeginKnop.Visible And Form2.MouseStatus > -1 Then
                 Do While Form2.MouseStatus > -1
                     Form2.MouseStatus = Form2.ShowCursor(0)
                 Loop
