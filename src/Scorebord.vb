@@ -171,8 +171,8 @@ Partial Public Class Scorebord
     Dim D4Openend As Boolean = False
     Friend KeepMouseOn As Boolean = False
     Dim MakeBackup As Boolean = False
-    Public Declare Auto Function GetCursorPos Lib "User32.dll" (ByRef lpPoint As System.Drawing.Point) As Long
-    Public Declare Sub mouse_event Lib "user32" (ByVal dwFlags As Long, ByVal dx As Long, ByVal dy As Long, ByVal cButtons As Long, ByVal dwExtraInfo As Long)
+    Public Declare Auto Function GetCursorPos Lib "User32.dll" (ByRef lpPoint As System.Drawing.Point) As Integer
+    Public Declare Sub mouse_event Lib "user32" (ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As IntPtr)
     ''' <summary>
     ''' mouse_event flags for pressing and releasing the left button; a full click needs both, down
     ''' before up.
@@ -207,7 +207,7 @@ Partial Public Class Scorebord
     ''' pressed.
     ''' </summary>
     Private Const KEYEVENTF_KEYUP As Integer = 2
-    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Long, ByVal dwExtraInfo As Long)
+    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As IntPtr)
     Dim KEY As Byte = 0
     Dim FromKeys As Boolean = False
     Dim nLockUsed As Boolean = False
@@ -262,10 +262,10 @@ Partial Public Class Scorebord
     Friend UpDown As Boolean = False
 
     Declare Function LockWindowUpdate Lib "user32" Alias "LockWindowUpdate" (ByVal hWnd As IntPtr) As Boolean
-    Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As String) As Long
-    Declare Function SetWindowPos Lib "user32" Alias "SetWindowPos" (ByVal hwnd As Long, ByVal hWndInsertAfter As Long, ByVal x As Long, ByVal y As Long, ByVal cx As Long, ByVal cy As Long, ByVal wFlags As Long) As Long
+    Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
+    Declare Function SetWindowPos Lib "user32" Alias "SetWindowPos" (ByVal hwnd As IntPtr, ByVal hWndInsertAfter As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
 
-    Declare Function MouseDoClick Lib "user32.dll" Alias "mouse_event" (ByVal flag, ByVal x, ByVal y, ByVal button, ByVal extra)
+    Declare Function MouseDoClick Lib "user32.dll" Alias "mouse_event" (ByVal flag As Integer, ByVal x As Integer, ByVal y As Integer, ByVal button As Integer, ByVal extra As IntPtr) As Integer
     Declare Function SendMessageW Lib "user32" (ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
     ''' <summary>
     ''' Unlike GetKeyState, this reads the key's state at the moment of the call rather than as of
