@@ -24,6 +24,13 @@ Public Class Varken
                 .Width = Me.Width
                 .Height = Me.Height
             End With
+        Catch
+            Me.Close()
+        End Try
+    End Sub
+
+    Private Sub Varken_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
+        Try
             Application.DoEvents()
             If Geluid1 = True Then
                 My.Computer.Audio.Play(My.Resources.snort, AudioPlayMode.WaitToComplete)
