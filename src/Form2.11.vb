@@ -134,7 +134,7 @@ Partial Public Class Form2
 
             ' Val gives 0 for empty or non-numeric text, so both fail the "< 1" test. For example,
             ' Val("") = 0, while Val("3a") = 3 passes.
-            If Week.Text = "" Or Lokaal.Text = "" Or Afdeling.Text = "" Or Bezoekers.Text = "" Or SPB1.Text = "" Or SPT1.Text = "" Or Val(TSPSB1.Text) < 1 Or Val(TSPST1.Text) < 1 Then
+            If Week.Text = "" Or Lokaal.Text = "" Or Afdeling.Text = "" Or Bezoekers.Text = "" Or SPB1.Text = "" Or SPT1.Text = "" Or Val(TSPSB1.Text) < 1 Or Val(TSPST1.Text) < 1 Or Math.Round(Val(TSPSB1.Text)) > Byte.MaxValue Or Math.Round(Val(TSPST1.Text)) > Byte.MaxValue Then
                 My.Forms.Dialog7.Label1.Text = "Er ontbreken wedstrijdgegevens"
                 Timer1.Stop()
                 t1tick = 0
@@ -179,8 +179,8 @@ Partial Public Class Form2
             RecoverWed = 1
             ' Only a rise in either player count against the last stored check marks the players
             ' as changed and clears BRT100 for this match. The new counts are stored right after,
-            ' so a lowered count never triggers it. TSPACheck and TSPBCheck are Byte, so a count
-            ' above 255 throws on the assignment below.
+            ' so a lowered count never triggers it. TSPACheck and TSPBCheck are Byte, which is why a
+            ' count above 255 is refused above.
             If (TSPACheck(1) < Val(TSPST1.Text)) Or (TSPBCheck(1) < Val(TSPSB1.Text)) Then
                 Pchanged = True
                 BRT100(RecoverWed) = False
@@ -313,7 +313,7 @@ Partial Public Class Form2
                 Exit Sub
             End If
 
-            If Week.Text = "" Or Lokaal.Text = "" Or Afdeling.Text = "" Or Bezoekers.Text = "" Or SPB2.Text = "" Or SPT2.Text = "" Or Val(TSPSB2.Text) < 1 Or Val(TSPST2.Text) < 1 Then
+            If Week.Text = "" Or Lokaal.Text = "" Or Afdeling.Text = "" Or Bezoekers.Text = "" Or SPB2.Text = "" Or SPT2.Text = "" Or Val(TSPSB2.Text) < 1 Or Val(TSPST2.Text) < 1 Or Math.Round(Val(TSPSB2.Text)) > Byte.MaxValue Or Math.Round(Val(TSPST2.Text)) > Byte.MaxValue Then
                 My.Forms.Dialog7.Label1.Text = "Er ontbreken wedstrijdgegevens"
                 Timer1.Stop()
                 t1tick = 0
