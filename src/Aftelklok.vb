@@ -14,7 +14,7 @@ Public Class Aftelklok
     Private Declare Function SetCursorPos Lib "user32" (ByVal X As Integer, ByVal Y As Integer) As Integer
     Public Declare Function GetKeyState Lib "user32" (ByVal ByValnVirtKey As Int32) As Int16
     Private Const KEYEVENTF_KEYUP As Integer = &H2
-    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Long, ByVal dwExtraInfo As Long)
+    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As IntPtr)
     Dim SoundBlock As Boolean = True
 
     Private Sub Aftelklok_Load(sender As Object, e As EventArgs) Handles MyBase.Load
