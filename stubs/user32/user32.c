@@ -20,7 +20,7 @@ short GetKeyState(int vk) { return (short)(vk == 0x90 ? numlock_on : 0); }
 short GetAsyncKeyState(int vk) { (void)vk; return 0; }
 
 /* A key press (flags without KEYEVENTF_KEYUP = 2) of NumLock flips its toggle. */
-void keybd_event(uint8_t vk, uint8_t scan, int64_t flags, int64_t extra)
+void keybd_event(uint8_t vk, uint8_t scan, uint32_t flags, uintptr_t extra)
 {
     (void)scan; (void)extra;
     if (vk == 0x90 && !(flags & 2)) numlock_on = !numlock_on;
@@ -36,7 +36,7 @@ int SetCursorPos(int x, int y)
     return 1;
 }
 
-void mouse_event(int64_t flags, int64_t dx, int64_t dy, int64_t buttons, int64_t extra)
+void mouse_event(uint32_t flags, uint32_t dx, uint32_t dy, uint32_t buttons, uintptr_t extra)
 {
     (void)flags; (void)dx; (void)dy; (void)buttons; (void)extra;
 }
