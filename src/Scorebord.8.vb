@@ -48,9 +48,13 @@ Partial Public Class Scorebord
             collection = GetObject("Winmgmts:").ExecQuery("Select * from Win32_DiskDrive")
             For Each objx In collection
                 If InStr(objx.MediaType.ToString, "External hard disk media") And objx.Caption <> "" Then
-                    FlashCount += 1
-                    FlashDrive(FlashCount) = DriveInfo(HDDCount) + "\"
-                    Form2.USBDrive = DriveInfo(HDDCount) + "\"
+                    For Each DiskPartition In GetObject("Winmgmts:").ExecQuery("ASSOCIATORS OF {Win32_DiskDrive.DeviceID='" & objx.DeviceID.ToString.Replace("\", "\\") & "'} WHERE AssocClass = Win32_DiskDriveToDiskPartition")
+                        For Each LogicalDisk In GetObject("Winmgmts:").ExecQuery("ASSOCIATORS OF {Win32_DiskPartition.DeviceID='" & DiskPartition.DeviceID.ToString & "'} WHERE AssocClass = Win32_LogicalDiskToPartition")
+                            FlashCount += 1
+                            FlashDrive(FlashCount) = LogicalDisk.Caption + "\"
+                            Form2.USBDrive = LogicalDisk.Caption + "\"
+                        Next
+                    Next
                     If Form2.CheckUSBDrive = False Then ScBackup.Visible = False
                 End If
             Next
