@@ -17,6 +17,14 @@ Public Class Vingerknip
                 .Width = Me.Width
                 .Height = Me.Height
             End With
+        Catch
+            Me.Dispose()
+            Me.Close()
+        End Try
+    End Sub
+
+    Private Sub Vingerknip_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+        Try
             ' Paints the image before the blocking sound call. The timer starts only after the
             ' sound ends, so the form closes 1 s later.
             Application.DoEvents()
