@@ -70,8 +70,10 @@ def league():
         date = day + datetime.timedelta(days=7 * (w - week))
         for div in "AB":
             ids = [p for p in TEAMS if TEAMS[p][2] == div]
-            for a, b in ROUNDS[w % 3]:
-                home, away = (ids[a], ids[b]) if (w // 3) % 2 == 0 else (ids[b], ids[a])
+            # The rounds are counted from the match day's week, so that the match day always has the
+            # same matches (Keu Zuid at home against De Witte Bal) whatever week of the season it is.
+            for a, b in ROUNDS[(w - week) % 3]:
+                home, away = (ids[b], ids[a]) if ((w - week) // 3) % 2 == 0 else (ids[a], ids[b])
                 # Division B plays the cup on match days of even weeks, its competition a day later.
                 if div == "B" and w % 2 == week % 2:
                     add("KVA", "2", home, away, w, date)
