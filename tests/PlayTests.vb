@@ -79,6 +79,26 @@ Public Class PlayTests
         Assert.Null(OpenForm("Scorebord"))
     End Sub
 
+    ' A target above 255, more than the board counts, is refused on W1 as missing match data
+    ' instead of stopping the start page with an overflow; the board stays closed.
+    <Fact>
+    Public Sub ATargetAbove255IsRefused()
+        Dim Page = Start()
+        Answered.Clear()
+        Answer("Dialog7", DialogResult.OK)
+        Run(Sub()
+                Page.Lokaal.Text = "Zaal Noord" : Page.Week.Text = "12" : Page.Afdeling.Text = "Derde A"
+                Page.Thuisploeg.Text = "De Keu A" : Page.Bezoekers.Text = "Sport B"
+                Page.SPT1.Text = "Jan Peeters" : Page.TSPST1.Text = "300" : Page.SPB1.Text = "Luc Maes" : Page.TSPSB1.Text = "8"
+                Page.W1.PerformClick()
+            End Sub)
+        Wait(600)
+        Assert.Equal({"Dialog7: Er ontbreken wedstrijdgegevens"}, Answered)
+        Assert.Null(OpenForm("Scorebord"))
+        ' A target above 100 gets a warning when the page is left; the next test starts anew.
+        Run(Sub() Page.TSPST1.Text = "10")
+    End Sub
+
     ' A's run stops at his target (the 12th PageDown does nothing); B still has his equalising
     ' inning and the game ends after it, with B's end points from his share of the target.
     <Fact>
