@@ -49,12 +49,12 @@ Partial Public Class Form4
                             If volumename IsNot Nothing Then
                                 ' Maps the logical disk back to a DriveInfo so the stored value
                                 ' has the same root form ("E:\") as the removable list.
-                                Dim judy = drives.FirstOrDefault(Function(dr) dr.Name.StartsWith($"{volumename}"))
+                                Dim volumeDrive = drives.FirstOrDefault(Function(dr) dr.Name.StartsWith($"{volumename}"))
                                 If ((TryCast(disk("MediaType"), String)).ToLowerInvariant.Contains("external")) Then
                                     ' Under Mono a drive is named by its mount point, and an external
                                     ' disk whose root is a folder has no DriveInfo: its root is then
                                     ' that folder.
-                                    DriveArrayUSB(TeL) = If(judy IsNot Nothing, judy.Name, volumename & IO.Path.DirectorySeparatorChar)
+                                    DriveArrayUSB(TeL) = If(volumeDrive IsNot Nothing, volumeDrive.Name, volumename & IO.Path.DirectorySeparatorChar)
                                     USBStick = True
                                     TeL = TeL + 1
                                 End If
