@@ -1,7 +1,7 @@
 ' Form4.EmailInput: loads the e-mail settings of Form2.Thuisploeg from the file that Dialog12
 ' writes (format in Dialog12.LeesPloegen) and shows the addresses under "Uitslag versturen naar"
-' (EmailAdressen). An unknown team leaves everything empty and port 0, which Form4.7 reports as
-' missing settings.
+' (EmailAdressen). An unknown team leaves everything empty and port 0, which the sending in
+' Form4.UitslagVersturen reports as missing settings.
 Partial Public Class Form4
     Sub EmailInput()
         SMTPServer = "" : PoortNr = 0 : SSLon = False : Afzender = "" : WWoord = ""

@@ -1,5 +1,5 @@
 ' Designer part of Scorebord: creates the board's controls and timers for a 1600 x 900 screen;
-' Openform (Scorebord.4.vb) rescales and repositions them to the real screen on Load.
+' Openform (Scorebord.BoardLayout.vb) rescales and repositions them to the real screen on Load.
 Partial Class Scorebord
 
     <System.Diagnostics.DebuggerStepThrough()> _

@@ -1,5 +1,5 @@
 ' Stand-in for System.Printing, the Windows print spooler's queues as WPF shows them, which Mono
-' lacks: the members that GalroFen calls (Form4.5.vb), answered by this machine's print spooler,
+' lacks: the members that GalroFen calls (Form4.UitslagAfdrukken.vb), answered by this machine's print spooler,
 ' CUPS, through its commands:
 '   LocalPrintServer.DefaultPrintQueue   the default destination (lpstat -d)
 '   PrintQueue.NumberOfJobs              the queue's jobs not yet done (lpstat -o)

@@ -1,5 +1,5 @@
 # Stands in for the SMTP server of a team's mail provider, through which Form4's "Uitslag versturen"
-# (Form4.7.vb) mails the result with the server, port and SSL of the team's e-mail settings
+# (Form4.UitslagVersturen.vb) mails the result with the server, port and SSL of the team's e-mail settings
 # (Dialog12). The SMTP work is done by Debian's python3-aiosmtpd on 127.0.0.1:PORT, without TLS
 # (SSL off in the settings). aiosmtpd's Mailbox handler keeps each message it receives whole
 # (headers, body, attachments, and the envelope as X-MailFrom/X-RcptTo) as one file in the Maildir
