@@ -15,6 +15,19 @@ Partial Public Class Form2
     Inherits System.Windows.Forms.Form
     Implements IMessageFilter
 
+    ''' <summary>
+    ''' The roots ("E:\") of the logical disks on a Win32_DiskDrive, found through its partitions.
+    ''' </summary>
+    Friend Function LogicalDiskRoots(Drive As Object) As List(Of String)
+        Dim Roots As New List(Of String)
+        For Each DiskPartition In GetObject("Winmgmts:").ExecQuery("ASSOCIATORS OF {Win32_DiskDrive.DeviceID='" & Drive.DeviceID.ToString.Replace("\", "\\") & "'} WHERE AssocClass = Win32_DiskDriveToDiskPartition")
+            For Each LogicalDisk In GetObject("Winmgmts:").ExecQuery("ASSOCIATORS OF {Win32_DiskPartition.DeviceID='" & DiskPartition.DeviceID.ToString & "'} WHERE AssocClass = Win32_LogicalDiskToPartition")
+                Roots.Add(LogicalDisk.Caption + "\")
+            Next
+        Next
+        Return Roots
+    End Function
+
     Public Sub USBDrivecheck()
         NoDriveSchangeAllowed = False
         Me.TopMost = False
@@ -31,29 +44,16 @@ Partial Public Class Form2
 
             ' Entries use slots 1 to 30 and slot 0 stays empty. More than 30 entries throws, and
             ' the outer Catch turns that into the "unwritable" dialog.
-            Dim TempHDDrive(30) As String
-            Dim FreeHDDrive As Byte = 0
             Dim DrivesHD(30) As String
             Dim DriveHD As Byte = 0
-            For Each Disk In GetObject("Winmgmts:").ExecQuery("Select * from Win32_LogicalDisk")
-                ' In Win32_LogicalDisk, MediaType 12 is fixed hard disk media.
-                If Disk.MediaType.ToString = "12" Then
-                    If Disk.Caption <> "" Then
-                        FreeHDDrive = FreeHDDrive + 1
-                        TempHDDrive(FreeHDDrive) = Disk.Caption
-                    End If
-                End If
-            Next
 
             For Each Drive In GetObject("Winmgmts:").ExecQuery("Select * from Win32_DiskDrive")
 
                 If InStr(Drive.MediaType.ToString, "External hard disk media") And Drive.Caption <> "" Then
-                    For Each DiskPartition In GetObject("Winmgmts:").ExecQuery("ASSOCIATORS OF {Win32_DiskDrive.DeviceID='" & Drive.DeviceID.ToString.Replace("\", "\\") & "'} WHERE AssocClass = Win32_DiskDriveToDiskPartition")
-                        For Each LogicalDisk In GetObject("Winmgmts:").ExecQuery("ASSOCIATORS OF {Win32_DiskPartition.DeviceID='" & DiskPartition.DeviceID.ToString & "'} WHERE AssocClass = Win32_LogicalDiskToPartition")
-                            DriveHD = DriveHD + 1
-                            DrivesHD(DriveHD) = LogicalDisk.Caption + "\"
-                            USBDrive = LogicalDisk.Caption + "\"
-                        Next
+                    For Each Root In LogicalDiskRoots(Drive)
+                        DriveHD = DriveHD + 1
+                        DrivesHD(DriveHD) = Root
+                        USBDrive = Root
                     Next
                 End If
             Next

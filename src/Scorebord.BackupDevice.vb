@@ -30,30 +30,15 @@ Partial Public Class Scorebord
         Next
         Try
             Form2.USBDrive = ""
-            Dim DriveInfo(30) As String
-            Dim HDDCount As Byte = 0
             Dim FlashDrive(30) As String
             Dim FlashCount As Byte = 0
-            Dim collection As Object = GetObject("Winmgmts:").ExecQuery("Select * from Win32_LogicalDisk")
-            For Each objx In collection
-                ' In Win32_LogicalDisk, MediaType 12 is fixed hard disk media. Only those captions
-                ' are collected.
-                If objx.MediaType.ToString = "12" Then
-                    If objx.Caption <> "" Then
-                        HDDCount += 1
-                        DriveInfo(HDDCount) = objx.Caption
-                    End If
-                End If
-            Next
-            collection = GetObject("Winmgmts:").ExecQuery("Select * from Win32_DiskDrive")
+            Dim collection As Object = GetObject("Winmgmts:").ExecQuery("Select * from Win32_DiskDrive")
             For Each objx In collection
                 If InStr(objx.MediaType.ToString, "External hard disk media") And objx.Caption <> "" Then
-                    For Each DiskPartition In GetObject("Winmgmts:").ExecQuery("ASSOCIATORS OF {Win32_DiskDrive.DeviceID='" & objx.DeviceID.ToString.Replace("\", "\\") & "'} WHERE AssocClass = Win32_DiskDriveToDiskPartition")
-                        For Each LogicalDisk In GetObject("Winmgmts:").ExecQuery("ASSOCIATORS OF {Win32_DiskPartition.DeviceID='" & DiskPartition.DeviceID.ToString & "'} WHERE AssocClass = Win32_LogicalDiskToPartition")
-                            FlashCount += 1
-                            FlashDrive(FlashCount) = LogicalDisk.Caption + "\"
-                            Form2.USBDrive = LogicalDisk.Caption + "\"
-                        Next
+                    For Each Root In Form2.LogicalDiskRoots(objx)
+                        FlashCount += 1
+                        FlashDrive(FlashCount) = Root
+                        Form2.USBDrive = Root
                     Next
                     If Form2.CheckUSBDrive = False Then ScBackup.Visible = False
                 End If
