@@ -268,6 +268,7 @@ Partial Public Class Dialog18
 
             If Comp = "ZALDEREN" And SLT(1) = True Then
                 If EditedTSP = 0 Then
+                    PuT1.BackColor = Bcolor
                     Gegevensophalen.Visible = True
                     Exit Sub
                 Else

@@ -140,7 +140,8 @@ Partial Public Class Form2
 
                         Dim DriveLoaded As Boolean = False
                         ' Blocks the UI thread until the new volume reports ready. Each pass
-                        ' sleeps 500 ms per drive, so 5 drives cost 2.5 seconds per pass.
+                        ' sleeps 500 ms per drive up to the new volume while it is not ready, so
+                        ' 5 drives cost at most 2.5 seconds per pass.
                         While DriveLoaded = False
                             DriveLoaded = True    'To get out of the loop
                             For Each drive As IO.DriveInfo In My.Computer.FileSystem.Drives
@@ -150,6 +151,7 @@ Partial Public Class Form2
                                     DriveLoaded = False
                                 End If
                                 Thread.Sleep(500)
+                                If DriveLoaded = False Then Exit For
                             Next
                         End While
                         Application.DoEvents()
@@ -260,7 +262,7 @@ Partial Public Class Form2
             Case Keys.VolumeUp
                 LockWindowUpdate(Me.Handle)
                 Try
-                    SendMessageW(Me.Handle, &H319, Me.Handle, CType(VolDn, IntPtr))
+                    SendMessageW(Me.Handle, &H319, Me.Handle, CType(VolUp, IntPtr))
                 Catch
                 End Try
                 LockWindowUpdate(CType(0, IntPtr))
@@ -268,7 +270,7 @@ Partial Public Class Form2
             Case Keys.VolumeDown
                 LockWindowUpdate(Me.Handle)
                 Try
-                    SendMessageW(Me.Handle, &H319, Me.Handle, CType(VolUp, IntPtr))
+                    SendMessageW(Me.Handle, &H319, Me.Handle, CType(VolDn, IntPtr))
                 Catch
                 End Try
                 LockWindowUpdate(CType(0, IntPtr))

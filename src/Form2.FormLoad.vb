@@ -697,6 +697,7 @@ Partial Public Class Form2
             Dialog15.Dispose()
             UserMap = Environ("SystemDrive") & "\SeldaVik\"
             iniDir = UserMap & "Wedstrijddata\"
+            If Not System.IO.Directory.Exists(iniDir) Then System.IO.Directory.CreateDirectory(iniDir)
             Form6.Close()
         End Try
 

@@ -26,8 +26,8 @@ Partial Public Class Form2
 
         Dim MinOud As Byte
         Dim MinOud2 As Byte
-        Dim eindScore1 As Byte
-        Dim eindScore2 As Byte
+        Dim eindScore1 As Integer
+        Dim eindScore2 As Integer
 
         Dim MTS1 As Byte
         Dim ETS1 As Byte
@@ -196,7 +196,8 @@ Partial Public Class Form2
                         Teamstand = True
                     End If
 
-                    ' The running totals are Bytes; a total above 255 raises an overflow.
+                    ' The running totals are Integers, so a last turn that passes a target near 255
+                    ' is read and cut back to the target below.
                     If opgaan(RecoverWed) = True Then
                         'teams gaan normaal
                         If Not ets = "" Then

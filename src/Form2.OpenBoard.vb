@@ -445,6 +445,7 @@ Partial Public Class Form2
 
                         If GetMinimaal < 0 Then
                             GetMinimaal = 0
+                            TextBoxBraak = "0"
                         Else
                             TextBoxBraak = Math.Round(GetMinimaal, 3).ToString("N2")
                         End If
@@ -483,6 +484,7 @@ Partial Public Class Form2
 
                     If GetMinimaal < 0 Then
                         GetMinimaal = 0
+                        TextBoxBraak = "0"
                     Else
                         TextBoxBraak = Math.Round(GetMinimaal, 3).ToString("N2")
                     End If

@@ -544,6 +544,11 @@ Partial Public Class Form4
             Else
                 Pnt2B.Text = "0.00"
             End If
+        Else
+            Pnt2A.Text = "0"
+            Pnt2B.Text = "0"
+            ExPnt2A.Text = "0"
+            ExPnt2B.Text = "0"
         End If
 
         If Form2.ForfaitT(3) = False And Form2.ForfaitB(3) = False Then
@@ -634,6 +639,11 @@ Partial Public Class Form4
             Else
                 Pnt3B.Text = "0.00"
             End If
+        Else
+            Pnt3A.Text = "0"
+            Pnt3B.Text = "0"
+            ExPnt3A.Text = "0"
+            ExPnt3B.Text = "0"
         End If
 
         If Form2.ForfaitT(4) = False And Form2.ForfaitB(4) = False Then
@@ -725,6 +735,11 @@ Partial Public Class Form4
         Else
             Pnt4B.Text = "0.00"
         End If
+        Else
+            Pnt4A.Text = "0"
+            Pnt4B.Text = "0"
+            ExPnt4A.Text = "0"
+            ExPnt4B.Text = "0"
         End If
 
         ' Str() always writes "." as the decimal point. Under nl-BE, CDec reads "." as a group

@@ -67,6 +67,7 @@ Public Class RemoteSetting
             RButtonOkay = False
             Endcheck = False
             Application.DoEvents()
+            Return True
         End If
         ' Once a result is shown (Lime for success, OrangeRed for failure), the next key only
         ' restarts the test and is swallowed.

@@ -426,6 +426,7 @@ Partial Public Class Scorebord
         NPA.Update()
         NPB.Update()
         UpdateLabels()
+        LockWindowUpdate(IntPtr.Zero)
 
         Application.DoEvents()
         ' Switching TopMost on and then off brings the form to the front once without keeping it

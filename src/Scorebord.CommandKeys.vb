@@ -33,7 +33,7 @@ Partial Public Class Scorebord
                 ' LockWindowUpdate(0) still runs to release it.
                 LockWindowUpdate(Me.Handle)
                 Try
-                    SendMessageW(Me.Handle, MsgNo, Me.Handle, New IntPtr(VolDn))
+                    SendMessageW(Me.Handle, MsgNo, Me.Handle, New IntPtr(VolUp))
                 Catch
                 End Try
                 LockWindowUpdate(0)
@@ -41,7 +41,7 @@ Partial Public Class Scorebord
             Case Keys.VolumeDown
                 LockWindowUpdate(Me.Handle)
                 Try
-                    SendMessageW(Me.Handle, MsgNo, Me.Handle, New IntPtr(VolUp))
+                    SendMessageW(Me.Handle, MsgNo, Me.Handle, New IntPtr(VolDn))
                 Catch
                 End Try
                 LockWindowUpdate(0)

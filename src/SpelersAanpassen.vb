@@ -379,11 +379,13 @@ Public Class SpelersAanpassen
 
             ' These shifts move the filled names upward, so filled rows always sit above empty
             ' ones. For example, {"", "", C} becomes {"", C, ""} here and then {C, "", ""} below.
-            ' Only tmp, orgtsp and min are moved.
+            ' The candidates' IDs and original TSP (VervangSpelerID, TSPORG) move with them.
             If tmp(2) = "" And tmp(3) <> "" Then
                 tmp(2) = tmp(3) : tmp(3) = ""
                 orgtsp(2) = orgtsp(3) : orgtsp(3) = 0
                 min(2) = min(3) : min(3) = False
+                VervangSpelerID(2) = VervangSpelerID(3) : VervangSpelerID(3) = ""
+                TSPORG(2) = TSPORG(3) : TSPORG(3) = 0
             End If
 
             ' The inner block repeats the first shift, because moving row 2 up can leave row 2
@@ -392,10 +394,14 @@ Public Class SpelersAanpassen
                 tmp(1) = tmp(2) : tmp(2) = ""
                 orgtsp(1) = orgtsp(2) : orgtsp(2) = 0
                 min(1) = min(2) : min(2) = False
+                VervangSpelerID(1) = VervangSpelerID(2) : VervangSpelerID(2) = ""
+                TSPORG(1) = TSPORG(2) : TSPORG(2) = 0
                 If tmp(2) = "" And tmp(3) <> "" Then
                     tmp(2) = tmp(3) : tmp(3) = ""
                     orgtsp(2) = orgtsp(3) : orgtsp(3) = 0
                     min(2) = min(3) : min(3) = False
+                    VervangSpelerID(2) = VervangSpelerID(3) : VervangSpelerID(3) = ""
+                    TSPORG(2) = TSPORG(3) : TSPORG(3) = 0
                 End If
             End If
 

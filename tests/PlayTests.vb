@@ -113,6 +113,18 @@ Public Class PlayTests
         Assert.Equal({"11,80", "6,65", "5,000"}, Texts(S, "EindpuntenA", "EindpuntenB", "GemB"))
     End Sub
 
+    ' A game stored as ended in inning 40, opened again: the winner gets (60 - 40) x 0,2 = 4 and the
+    ' loser, whose share 6 x 1/40 + (30 - 40) x 0,2 is below zero, gets 0, whichever of the two won.
+    <Fact>
+    Public Sub TheLosersEndPointsDoNotGoBelowZero()
+        Dim Between = String.Concat(Enumerable.Repeat(vbCrLf & "0", 76))
+        Dim S = Board(Start("10", "40", vbCrLf & "0" & vbCrLf & "1" & Between & vbCrLf & "10" & vbCrLf & "0"))
+        Assert.Equal({"4", "0"}, Texts(S, "EindpuntenA", "EindpuntenB"))
+        Dispose()
+        S = Board(Start("40", "10", vbCrLf & "1" & vbCrLf & "0" & Between & vbCrLf & "0" & vbCrLf & "10"))
+        Assert.Equal({"0", "4"}, Texts(S, "EindpuntenA", "EindpuntenB"))
+    End Sub
+
     ' C in A's turn reopens B's last inning: PageUp takes one off and Enter writes it again. Left
     ' with Home (Dialog8: PageUp for yes, Enter), the running game reopens where it stopped.
     <Fact>

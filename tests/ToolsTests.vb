@@ -1,7 +1,8 @@
 Imports System.IO
 Imports Xunit
 
-' The start page's tools: sound settings (F9), help (F1) and start with Windows (Ctrl+O).
+' The start page's tools: sound settings (F9), help (F1), the remote's test (Ctrl+R) and start
+' with Windows (Ctrl+O).
 Public Class ToolsTests
     ' The start page ready for its keys, with the focus on LLokaal (no field).
     Private Function OnLLokaal() As GalroFen.Form2
@@ -25,6 +26,15 @@ Public Class ToolsTests
             Run(Sub() GetType(Control).GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, {New KeyEventArgs(Key)}))
             Wait(130)
         Next
+    End Sub
+
+    ' A key as the form's ProcessCmdKey gets it: the volume keys, which the X server does not hand
+    ' on as such.
+    Private Sub CmdKey(Target As Func(Of Form), Key As Keys)
+        Run(Sub()
+                Dim F = Target()
+                F.GetType.GetMethod("ProcessCmdKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {New Message, Key})
+            End Sub)
     End Sub
 
     ' Ctrl+O: Ctrl goes down first (Mono's SendKeys sends it after the O), then O.
@@ -57,6 +67,28 @@ Public Class ToolsTests
         Run(Sub() Assert.Equal(Before - 2, Page.GetVol()))
         KeyDown(Page, Windows.Forms.Keys.F11)
         Run(Sub() Assert.Equal(Before - 4, Page.GetVol()))
+        ' The keyboard's volume keys step as they are named, on the start page and on the board.
+        CmdKey(Function() Page, Windows.Forms.Keys.VolumeUp)
+        Run(Sub() Assert.Equal(Before - 2, Page.GetVol()))
+        CmdKey(Function() GalroFen.My.MyProject.Forms.Scorebord, Windows.Forms.Keys.VolumeDown)
+        Run(Sub() Assert.Equal(Before - 4, Page.GetVol()))
+    End Sub
+
+    ' Ctrl+R, the remote's test: a key within a second of the first PageDown (the remote sending
+    ' too much) shows the failure, which stays until the next key.
+    <Fact>
+    Public Sub ARemoteKeyTooSoonShowsTheFailure()
+        Dim Page = OnLLokaal()
+        KeyDown(Page, Windows.Forms.Keys.ControlKey)
+        KeyDown(Page, Windows.Forms.Keys.R, True)
+        Dim Remote = CType(OpenForm("RemoteSetting"), GalroFen.RemoteSetting)
+        For Each Key In {Windows.Forms.Keys.PageUp, Windows.Forms.Keys.PageDown, Windows.Forms.Keys.PageUp}
+            CmdKey(Function() Remote, Key)
+        Next
+        Wait(300)
+        Run(Sub() Assert.Equal(Color.OrangeRed, Remote.Label1.BackColor))
+        Run(Sub() Remote.Close())
+        Wait(300)
     End Sub
 
     ' The search box and Zoeken show between Sluiten and the screen's right edge. "volume" is
