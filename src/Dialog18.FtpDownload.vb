@@ -50,7 +50,7 @@ Partial Public Class Dialog18
                 WebRequest.Create(fileURL)
             request.Method = WebRequestMethods.Ftp.DownloadFile
 
-            request.EnableSsl = False
+            request.EnableSsl = True
             request.Credentials = _
            New NetworkCredential(ftpusername, _
                                  ftppassword)

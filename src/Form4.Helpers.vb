@@ -38,7 +38,7 @@ Partial Public Class Form4
             DirectCast(System.Net.FtpWebRequest.Create _
             (New Uri(TestFile)), System.Net.FtpWebRequest)
             SCRequestSC.Method = System.Net.WebRequestMethods.Ftp.DownloadFile
-            SCRequestSC.EnableSsl = False
+            SCRequestSC.EnableSsl = True
             SCRequestSC.Timeout = 2000
             SCRequestSC.Credentials = New Net.NetworkCredential(UN, PW)
 
@@ -84,7 +84,7 @@ Partial Public Class Form4
             _FtpWebRequest.Credentials = New Net.NetworkCredential(_FTPUser, _FTPPass)
             ' By default KeepAlive is true, where the control connection is 
             ' not closed after a command is executed. 
-            _FtpWebRequest.EnableSsl = False
+            _FtpWebRequest.EnableSsl = True
             _FtpWebRequest.KeepAlive = False
             _FtpWebRequest.Timeout = 15000
 

@@ -6,6 +6,8 @@
 # players with TSP and IDs, the minimums per division, and a calendar of competition (ZALDEREN) and
 # cup (KVA) matches whose dates are counted from the program's match day (today, or yesterday
 # before 7:00, as Dialog18 counts it), so that there is always a match on the day the program runs.
+# The server takes only TLS (explicit FTPS, AUTH TLS), on the control and the data connections, with
+# the certificate ROOT.crt and its key ROOT.key that stubs/services.sh makes.
 # Usage: league.py ROOT [--serve]   (writes ROOT/out/*.json; with --serve also serves ROOT on :21)
 import datetime, json, os, sys
 
@@ -100,13 +102,15 @@ def write(root):
 
 def serve(root):
     from pyftpdlib.authorizers import DummyAuthorizer
-    from pyftpdlib.handlers import FTPHandler
+    from pyftpdlib.handlers import TLS_FTPHandler
     from pyftpdlib.servers import FTPServer
     authorizer = DummyAuthorizer()
     authorizer.add_user(USER, PASSWORD, root, perm="elr")
     authorizer.override_perm(USER, os.path.join(root, "in"), perm="elradfmwMT", recursive=True)
-    handler = FTPHandler
+    handler = TLS_FTPHandler
     handler.authorizer = authorizer
+    handler.certfile, handler.keyfile = root + ".crt", root + ".key"
+    handler.tls_control_required = handler.tls_data_required = True
     FTPServer(("127.0.0.1", 21), handler).serve_forever()
 
 
