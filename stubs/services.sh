@@ -7,14 +7,14 @@
 # store of this user takes in, as a public server's certificate is trusted.
 grep -q ' ftp\.league-results\.example$' /etc/hosts || echo '127.0.0.1 ftp.league-results.example' >> /etc/hosts
 export GALROFEN_LEAGUE="${GALROFEN_LEAGUE:-$HOME/GalroFen/league}"
-[ -f "$GALROFEN_LEAGUE.crt" ] || { mkdir -p "$GALROFEN_LEAGUE"; openssl req -x509 -newkey rsa:2048 -nodes -days 3650 \
+mkdir -p "$GALROFEN_LEAGUE"
+[ -f "$GALROFEN_LEAGUE.crt" ] || { openssl req -x509 -newkey rsa:2048 -nodes -days 3650 \
   -subj "/CN=ftp.league-results.example" -addext "subjectAltName=DNS:ftp.league-results.example" \
   -keyout "$GALROFEN_LEAGUE.key" -out "$GALROFEN_LEAGUE.crt" 2>/dev/null; }
 cert-sync --quiet --user "$GALROFEN_LEAGUE.crt" >/dev/null
 if (exec 3<>/dev/tcp/127.0.0.1/21) 2>/dev/null; then
   /usr/bin/python3 "$(dirname "${BASH_SOURCE[0]}")/ftp/league.py" "$GALROFEN_LEAGUE"
 else
-  mkdir -p "$GALROFEN_LEAGUE"
   setsid -f /usr/bin/python3 "$(dirname "${BASH_SOURCE[0]}")/ftp/league.py" "$GALROFEN_LEAGUE" --serve \
     >>"$GALROFEN_LEAGUE.log" 2>&1 </dev/null
   for i in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/21) 2>/dev/null && break; sleep 0.1; done
