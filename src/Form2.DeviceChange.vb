@@ -254,8 +254,8 @@ Partial Public Class Form2
 
 
     ''' <summary>
-    ''' Volume keys are turned into WM_APPCOMMAND (&amp;H319) messages to this window. VolumeUp
-    ''' returns True and is consumed. VolumeDown falls through to the end and returns False.
+    ''' Volume keys are turned into WM_APPCOMMAND (&amp;H319) messages to this window. Both
+    ''' return True and are consumed.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
         Select Case keyData
@@ -274,6 +274,7 @@ Partial Public Class Form2
                 Catch
                 End Try
                 LockWindowUpdate(CType(0, IntPtr))
+                Return True
             Case Keys.NumPad2
                 If LLokaal.Focused Then
                     InputKey = Keys.Down : ControlInput() : Return True

@@ -45,6 +45,7 @@ Partial Public Class Scorebord
                 Catch
                 End Try
                 LockWindowUpdate(0)
+                Return True
             Case Keys.NumLock
                 ' Both 0 and -128 have the low (toggle) bit clear, and -128 is only the key-down
                 ' bit. NumlockONOff is called only when Num Lock reads as off.

@@ -657,7 +657,7 @@ Public Class SpelersAanpassen
 
     ''' <summary>
     ''' This moves the highlight one row down and stays put on the last filled row. When no row is
-    ''' highlighted, row 1 is highlighted.
+    ''' highlighted, row 1 is highlighted if it holds a candidate.
     ''' </summary>
     Sub GoDown()
         If VervangSpeler1.BackColor = Color.Lime And VervangSpeler2.BackColor <> Color.LightGray Then
@@ -679,13 +679,13 @@ Public Class SpelersAanpassen
                 Waarschuwing.Visible = False
             End If
         ElseIf VervangSpeler2.BackColor <> Color.Lime Then
-            ' When row 3 is empty, row 2 is returned to its warned or plain colour before row 1
-            ' takes the highlight.
-            If VervangSpeler3.BackColor = Color.LightGray Then
+            ' When row 3 is empty, a filled row 2 is returned to its warned or plain colour before
+            ' row 1 takes the highlight; an empty row 2 keeps its empty marker.
+            If VervangSpeler3.BackColor = Color.LightGray And VervangSpeler2.BackColor <> Color.LightGray Then
                 If WarningColor(2) = True Then VervangSpeler2.BackColor = Color.OrangeRed Else VervangSpeler2.BackColor = Color.Yellow
                 S2.Visible = False
             End If
-            If VervangSpeler3.BackColor <> Color.Lime Then
+            If VervangSpeler3.BackColor <> Color.Lime And VervangSpeler1.BackColor <> Color.LightGray Then
                 VervangSpeler1.BackColor = Color.Lime
                 If WarningColor(1) = True Then Waarschuwing.Visible = True Else Waarschuwing.Visible = False
                 S1.Visible = True
@@ -695,7 +695,7 @@ Public Class SpelersAanpassen
 
     ''' <summary>
     ''' This moves the highlight one row up. From row 1, or with no highlight at all, row 1 is
-    ''' highlighted.
+    ''' highlighted if it holds a candidate.
     ''' </summary>
     Sub GoUp()
         If VervangSpeler3.BackColor = Color.Lime And VervangSpeler2.BackColor <> Color.LightGray Then
@@ -716,7 +716,7 @@ Public Class SpelersAanpassen
             Else
                 Waarschuwing.Visible = False
             End If
-        Else
+        ElseIf VervangSpeler1.BackColor <> Color.LightGray Then
             VervangSpeler1.BackColor = Color.Lime
             S1.Visible = True
             If WarningColor(1) = True Then

@@ -171,8 +171,10 @@ Public Class NewMatchTests
     End Sub
 
     ' While game 2 is played a home player is substituted (right button, Vermelding, SpelersAanpassen):
-    ' at place 1 the only other player, Frank Hermans (58), is above place 2 and marked; at place 4,
-    ' after 55 at place 3, he fits, is preselected and taken, and the change is noted.
+    ' at place 1 the only other player, Frank Hermans (58), is above place 2 and marked, and Down
+    ' highlights him and leaves the empty rows empty; at place 4, after 55 at place 3, he fits, is
+    ' preselected and taken, and the change is noted. With Guido Aerts, the one left, out of the
+    ' team, place 3 has no candidate: Up, Left and Enter (OK) close without a change.
     <Fact>
     Public Sub ASubstitutionKeepsTheOrderAndIsNoted()
         Dim D = Open("Keu Zuid")
@@ -195,10 +197,23 @@ Public Class NewMatchTests
                         Assert.Equal({"Frank Hermans", "58"}, {S.VervangSpeler1.Text, S.VervangPunten1.Text})
                         Assert.Equal(Place = 1, S.VervangSpeler1.BackColor = Color.OrangeRed)
                         Assert.Equal(Place = 4, S.S1.Visible)
+                    End Sub)
+                If Place = 1 Then PressKeys("Down")
+                Run(Sub()
+                        Dim S = Application.OpenForms.OfType(Of GalroFen.SpelersAanpassen).Single
+                        Assert.Equal({Color.Lime, Color.LightGray}, {S.VervangSpeler1.BackColor, S.VervangSpeler2.BackColor})
                         Press(If(Place = 1, S.Cancel_Button, S.OK_Button))
                     End Sub)
                 Wait(500)
             Next
+            Run(Sub() Page.ThuisPloegSpelers(5) = "")
+            Answer("Vermelding", DialogResult.OK)
+            Post(Sub() Press(Page.SPT3, MouseButtons.Right))
+            Wait(1200)
+            PressKeys("Up", "Left", "Return")
+            Wait(500)
+            Assert.Null(OpenForm("SpelersAanpassen"))
+            Run(Sub() Assert.Equal({"Eddy Willems", "55"}, {Page.SPT3.Text, Page.TSPST3.Text}))
             Run(Sub() Assert.Equal({"Patrick Mertens", "Frank Hermans", "58"}, {Page.SPT1.Text, Page.SPT4.Text, Page.TSPST4.Text}))
             Assert.Equal("Wedstrijd 4 Guido Aerts (Keu Zuid) vervangen door Frank Hermans", File.ReadAllLines(Data & "Meldingen.dat")(3))
         Finally

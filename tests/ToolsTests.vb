@@ -29,13 +29,15 @@ Public Class ToolsTests
     End Sub
 
     ' A key as the form's ProcessCmdKey gets it: the volume keys, which the X server does not hand
-    ' on as such.
-    Private Sub CmdKey(Target As Func(Of Form), Key As Keys)
+    ' on as such. True when the form took the key, so that it goes no further.
+    Private Function CmdKey(Target As Func(Of Form), Key As Keys) As Boolean
+        Dim Taken As Boolean
         Run(Sub()
                 Dim F = Target()
-                F.GetType.GetMethod("ProcessCmdKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {New Message, Key})
+                Taken = F.GetType.GetMethod("ProcessCmdKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {New Message, Key})
             End Sub)
-    End Sub
+        Return Taken
+    End Function
 
     ' Ctrl+O: Ctrl goes down first (Mono's SendKeys sends it after the O), then O.
     Private Sub CtrlO(Page As GalroFen.Form2)
@@ -67,10 +69,11 @@ Public Class ToolsTests
         Run(Sub() Assert.Equal(Before - 2, Page.GetVol()))
         KeyDown(Page, Windows.Forms.Keys.F11)
         Run(Sub() Assert.Equal(Before - 4, Page.GetVol()))
-        ' The keyboard's volume keys step as they are named, on the start page and on the board.
+        ' The keyboard's volume keys step as they are named, on the start page and on the board, and
+        ' are taken there, so that Windows does not step the volume a second time.
         CmdKey(Function() Page, Windows.Forms.Keys.VolumeUp)
         Run(Sub() Assert.Equal(Before - 2, Page.GetVol()))
-        CmdKey(Function() GalroFen.My.MyProject.Forms.Scorebord, Windows.Forms.Keys.VolumeDown)
+        Assert.True(CmdKey(Function() GalroFen.My.MyProject.Forms.Scorebord, Windows.Forms.Keys.VolumeDown))
         Run(Sub() Assert.Equal(Before - 4, Page.GetVol()))
     End Sub
 
